@@ -1,0 +1,223 @@
+Partial Public Class main_Renamed
+    Inherits System.Windows.Forms.Form
+
+    '***************************************************************
+    'マスをダブルクリックした時の処理
+    '
+    'マスに置かれたブロックの種類に応じた設定ウィンドウを表示する
+    '
+    '***************************************************************
+    Private Sub Picture1_MouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Picture1.MouseDoubleClick
+
+        ' A non-left double-click opens nothing and leaves iEditState unchanged.
+        If e.Button <> Windows.Forms.MouseButtons.Left Then
+            Exit Sub
+        End If
+
+        Select Case (iType(iX, iY))
+            Case 0      'なし
+            Case 1      '開始
+                start.ShowDialog()
+            Case 2      '何もしない
+                nop.ShowDialog()
+            Case 3      'ラベル
+                label.ShowDialog()
+            Case 4      'ジャンプ
+                jump.ShowDialog()
+            Case 5      'スイッチの値で分岐
+                switchcheck.ShowDialog()
+            Case 6      'ビープ
+                beep.ShowDialog()
+            Case 7      '一時変数セット
+                tempvisible.ShowDialog()
+            Case 8      '一時変数チェック
+                tempcheck.ShowDialog()
+            Case 9      '一時変数を出力
+                templog.ShowDialog()
+            Case 10     'ウオッチ変数セット
+                watchvisible.ShowDialog()
+            Case 11     'ウオッチ変数チェック
+                watchcheck.ShowDialog()
+            Case 12     'ドット表示
+                dotvisible.ShowDialog()
+            Case 13     '文字表示
+                textvisible.ShowDialog()
+            Case 14     '数秒待つ
+                timersleep.ShowDialog()
+        End Select
+
+        ' Dialogs are modal, so this runs after the dialog closes. It also runs for an empty cell
+        ' or an unlisted type.
+        iEditState = 1
+    End Sub
+
+    '***************************************************************
+    'マスに対してマウスを押した時の処理
+    '***************************************************************
+    Private Sub Picture1_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Picture1.MouseDown
+
+        Dim x As Integer
+        Dim y As Integer
+
+        If e.Button <> Windows.Forms.MouseButtons.Left Then
+
+            ' A value of -1 in all four corners marks that no range rectangle is shown.
+            iRectDownX = -1
+            iRectDownY = -1
+            iRectUpX = -1
+            iRectUpY = -1
+            ' In state 2 the iMove buffers hold a copy of a region taken from the grid at iMoveX1,
+            ' iMoveY1. Writing it back restores every field of each cell, including its selection
+            ' mark. The region must lie inside the grid arrays.
+            If iMouseState = 2 Then
+                For y = 0 To iMoveSizeY - 1
+                    For x = 0 To iMoveSizeX - 1
+                        iType(iMoveX1 + x, iMoveY1 + y) = iMoveType(x, y)
+                        iYes(iMoveX1 + x, iMoveY1 + y) = iMoveYes(x, y)
+                        iNo(iMoveX1 + x, iMoveY1 + y) = iMoveNo(x, y)
+                        iData1(iMoveX1 + x, iMoveY1 + y) = iMoveData1(x, y)
+                        iData2(iMoveX1 + x, iMoveY1 + y) = iMoveData2(x, y)
+                        iSel(iMoveX1 + x, iMoveY1 + y) = iMoveSel(x, y)
+                    Next x
+                Next y
+            End If
+            ' Picture3 is hidden and the state is reset on every non-left press, whether or not a
+            ' move was in progress.
+            Picture3.Enabled = False
+            Picture3.Visible = False
+            iMouseState = 0
+
+            Call Me.Refresh()
+            Exit Sub
+        End If
+
+        ' The pressed cell comes from iX and iY, not from e, so they must already hold the cell
+        ' under the pointer. The pixel test below then checks that the press lands on the block
+        ' itself.
+        iDownX = iX
+        iDownY = iY
+        Debug.Print("Picture1_MouseDown X=" & iX & " Y=" & iY)
+
+        ' Only the idle state reacts to a left press. In any other state, only iDownX and iDownY
+        ' are updated.
+        Select Case iMouseState
+            Case 0      '何もしてない時
+                ' Cells sit on an 80-pixel pitch with a 16-pixel margin, and each block occupies
+                ' 64 pixels. For example, column 2 spans x 176 to 240, exclusive. A press in the
+                ' gap between blocks counts as outside and starts a range selection.
+                If 16 + 80 * iDownX < e.X And e.X < 16 + 80 * iDownX + 64 And 16 + 80 * iDownY < e.Y And e.Y < 16 + 80 * iDownY + 64 Then
+
+                    ' Picture1 のマス目内をマウスダウンした
+                    Debug.Print("ブロックのマス目内をマウスダウンした")
+
+                    If iType(iDownX, iDownY) <> 0 Then
+                        Debug.Print("マウスダウンした所にブロックがある")
+
+                        If iSel(iDownX, iDownY) = True Then
+                            Debug.Print("前回選択したブロックをマウスダウンした")
+
+                            '前回選択したブロックをマウスダウンした
+                            iMouseState = 1
+
+                        Else
+                            Debug.Print("新規にブロックをマウスダウンした")
+
+                            ' The test is an exact match, so Ctrl combined with Shift or Alt falls
+                            ' to single selection.
+                            If Control.ModifierKeys = Keys.Control Then
+                                'コントロールキーを押している(複数選択モード)
+                                Debug.Print("複数選択モード")
+
+                                '新規にブロックをマウスダウンした
+                                For y = 0 To 20 - 1
+                                    ' In multi-select mode only stale marks on empty cells are
+                                    ' cleared. Blocks that are already selected stay selected.
+                                    For x = 0 To 20 - 1
+                                        If iType(x, y) = 0 And iSel(x, y) = True Then
+                                            iSel(x, y) = False
+                                        End If
+                                    Next x
+                                Next y
+                                iMouseState = 1
+
+                            Else
+                                'コントロールキーを押していない(単独選択モード)
+                                Debug.Print("単独選択モード")
+
+                                ' The grid is a fixed 20 by 20, so the selection arrays must be at
+                                ' least that size.
+                                For y = 0 To 20 - 1
+                                    For x = 0 To 20 - 1
+                                        iSel(x, y) = False
+                                    Next x
+                                Next y
+                                iSel(iDownX, iDownY) = True
+                                iMouseState = 1
+                            End If
+
+                        End If
+
+                    Else
+                        Debug.Print("マウスダウンした所にブロックが無い")
+
+                        '矩形表示開始
+                        iRectDownX = e.X
+                        iRectDownY = e.Y
+                        iRectUpX = e.X
+                        iRectUpY = e.Y
+                        If Control.ModifierKeys = Keys.Control Then
+                            'コントロールキーを押している(複数範囲選択モード)
+                            '追加範囲選択
+                            Debug.Print("複数範囲選択モード")
+
+                        Else
+                            'コントロールキーを押していない(単独範囲選択モード)
+                            '１つのみの範囲選択とする
+                            Debug.Print("単独範囲選択モード")
+
+                            For y = 0 To 20 - 1
+                                For x = 0 To 20 - 1
+                                    iSel(x, y) = False
+                                Next x
+                            Next y
+
+                        End If
+                    End If
+
+
+                Else
+                    ' Picture1 のマス目外をマウスダウンした
+                    Debug.Print("ブロックのマス目外をマウスダウンした")
+
+                    '矩形表示開始
+                    iRectDownX = e.X
+                    iRectDownY = e.Y
+                    iRectUpX = e.X
+                    iRectUpY = e.Y
+                    If Control.ModifierKeys = Keys.Control Then
+                        'コントロールキーを押している(複数範囲選択モード)
+                        '追加範囲選択
+                        Debug.Print("複数範囲選択モード")
+
+                    Else
+                        'コントロールキーを押していない(単独範囲選択モード)
+                        '１つのみの範囲選択とする
+                        Debug.Print("単独範囲選択モード")
+
+                        For y = 0 To 20 - 1
+                            For x = 0 To 20 - 1
+                                iSel(x, y) = False
+                            Next x
+                        Next y
+
+                    End If
+                End If
+
+                ' The redraw shows the cleared selection marks and the new rectangle.
+                Call Me.Refresh()
+
+        End Select
+
+    End Sub
+
+End Class
