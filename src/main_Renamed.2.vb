@@ -14,7 +14,18 @@ Partial Public Class main_Renamed
             Exit Sub
         End If
 
-        Select Case (iType(iX, iY))
+        block_dialog(iType(iX, iY))
+
+        ' Dialogs are modal, so this runs after the dialog closes. It also runs for an empty cell
+        ' or an unlisted type.
+        iEditState = 1
+    End Sub
+
+    '***************************************************************
+    'ブロックの種類に応じた設定ウィンドウを表示する（配置とダブルクリック）
+    '***************************************************************
+    Private Sub block_dialog(ByVal type As Integer)
+        Select Case (type)
             Case 0      'なし
             Case 1      '開始
                 start.ShowDialog()
@@ -45,10 +56,6 @@ Partial Public Class main_Renamed
             Case 14     '数秒待つ
                 timersleep.ShowDialog()
         End Select
-
-        ' Dialogs are modal, so this runs after the dialog closes. It also runs for an empty cell
-        ' or an unlisted type.
-        iEditState = 1
     End Sub
 
     '***************************************************************

@@ -86,13 +86,6 @@ Partial Public Class main_Renamed
     'COMポートのファイルパスを探す
     Private Declare Auto Function searchComName Lib "search_devicemanager.dll" (ByVal comName As String) As Integer
 
-    ''' <summary>
-    ''' cchBuffer is the StringBuilder capacity in characters. A return of 0 means failure, and a
-    ''' return larger than cchBuffer is the size needed.
-    ''' </summary>
-    Private Declare Auto Function GetShortPathName Lib "kernel32.dll" (ByVal lpszLongPath As _
-        String, ByVal lpszShortPath As System.Text.StringBuilder, ByVal cchBuffer As Integer) As Integer
-
     '移動用配列変数
     Dim iVScroll, iHScroll As Integer
     ''' <summary>

@@ -44,5 +44,119 @@ Namespace My.Resources
                 resourceCulture = value
             End Set
         End Property
+
+        Friend ReadOnly Property block_start() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("block_start", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property block_nop() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("block_nop", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property block_label() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("block_label", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property block_jump() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("block_jump", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property block_switchcheck() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("block_switchcheck", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property block_beep() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("block_beep", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property block_tempvisible() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("block_tempvisible", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property block_tempcheck() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("block_tempcheck", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property block_templog() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("block_templog", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property block_watchvisible() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("block_watchvisible", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property block_watchcheck() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("block_watchcheck", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property block_dotvisible() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("block_dotvisible", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property block_textvisible() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("block_textvisible", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property block_timersleep() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("block_timersleep", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property block_select() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("block_select", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property arrow_norm() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("arrow_norm", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property arrow_yes() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("arrow_yes", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property arrow_no() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("arrow_no", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property arrow_none() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("arrow_none", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
     End Module
 End Namespace
