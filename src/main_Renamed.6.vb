@@ -114,18 +114,18 @@ Partial Public Class main_Renamed
     End Sub
 
     Private Sub ButtonPut_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonPut.Click
-        Dim ix, iy As Integer
+        Dim x, y As Integer
         Dim i_selected As Integer = 0
 
-        For iy = 0 To 19
-            For ix = 0 To 19
-                If iSel(ix, iy) <> 0 Then
+        For y = 0 To 19
+            For x = 0 To 19
+                If iSel(x, y) <> 0 Then
                     i_selected = i_selected + 1
-                    iX = ix
-                    iY = iy
+                    iX = x
+                    iY = y
                 End If
-            Next ix
-        Next iy
+            Next x
+        Next y
 
         If i_selected <> 1 Then
             MsgBox("1つの配置場所を選択した状態で配置してください。")
