@@ -200,19 +200,19 @@ Partial Public Class main_Renamed
         Dim xx As Integer = 80 * x
         Dim yy As Integer = 80 * y
 
-        If type = DefNone Then
+        If type < DefStart Or DefTimerSleep < type Then
             Exit Sub
         End If
 
         g.DrawImage(bBlock(type), 16 + xx, 16 + yy, DefBlockSizeX, DefBlockSizeY)
         Select Case type
             Case DefJump        '行き先なし
-                arrow_draw(g, bArrowNone, xx, yy, yes)
+                arrow_draw(g, {bArrowNone, bArrowNone, bArrowNone, bArrowNone}, xx, yy, yes)
             Case DefSwitchCheck, DefTempCheck, DefWatchCheck
-                arrow_draw(g, bArrowYes(yes), xx, yy, yes)
-                arrow_draw(g, bArrowNo(no), xx, yy, no)
+                arrow_draw(g, bArrowYes, xx, yy, yes)
+                arrow_draw(g, bArrowNo, xx, yy, no)
             Case Else
-                arrow_draw(g, bArrowNorm(yes), xx, yy, yes)
+                arrow_draw(g, bArrowNorm, xx, yy, yes)
         End Select
 
         g.DrawString(block_text(type, data1, data2), Me.Font, Brushes.Black, _
@@ -223,46 +223,52 @@ Partial Public Class main_Renamed
         End If
     End Sub
 
-    Private Sub arrow_draw(ByVal g As Graphics, ByVal b As Bitmap, ByVal xx As Integer, ByVal yy As Integer, ByVal direction As Integer)
-        g.DrawImage(b, iArrowX(direction) + xx, iArrowY(direction) + yy, DefArrowSizeX, DefArrowSizeY)
+    Private Sub arrow_draw(ByVal g As Graphics, ByVal b() As Bitmap, ByVal xx As Integer, ByVal yy As Integer, ByVal direction As Integer)
+        If DefRight <= direction And direction <= DefTop Then
+            g.DrawImage(b(direction), iArrowX(direction) + xx, iArrowY(direction) + yy, DefArrowSizeX, DefArrowSizeY)
+        End If
     End Sub
 
-    'ブロックの設定を設定ウィンドウと同じ言葉で返す
+    'ブロックの設定を設定ウィンドウと同じ言葉で返す（設定ウィンドウに無い値は空）
     Private Function block_text(ByVal type As Integer, ByVal data1 As Integer, ByVal data2 As Integer) As String
         Dim i, n As Integer
         Dim s As String = ""
         Dim buf(DefExDataSize) As Integer
 
-        Select Case type
-            Case DefLabel, DefJump
-                s = ChrW(AscW("A") + data1)
-            Case DefSwitchCheck                 '無効は -、比較値は 1/0（上位ビットから）
-                For i = 5 To 0 Step -1
-                    If data1 And (2 ^ i) Then
-                        s = s & "-"
-                    ElseIf data2 And (2 ^ i) Then
-                        s = s & "1"
-                    Else
-                        s = s & "0"
-                    End If
-                Next i
-            Case DefBeep
-                s = beep.ComboOnnkai.Items(data1)
-            Case DefTempCheck
-                s = data1 & vbCrLf & tempcheck.ComboCompare.Items(data2)
-            Case DefTempLog
-                s = CStr(data1)
-            Case DefWatchCheck
-                i = data1 * 256 + data2
-                s = ((i And &H7C0) \ 64) & ":" & Format(i And &H3F, "00") & vbCrLf & watchcheck.ComboCompare.Items((i And &HF800) \ 2048)
-            Case DefTextVisible
-                Do While n < DefExSize AndAlso ex_get(data1, n, buf) = -1 AndAlso buf(16) <> 0
-                    s = s & ChrW(buf(16))
-                    n = n + 1
-                Loop
-            Case DefTimerSleep
-                s = data1 & "秒"
-        End Select
+        Try
+            Select Case type
+                Case DefLabel, DefJump
+                    s = label.ComboLabel.Items(data1)
+                Case DefSwitchCheck                 '無効は -、比較値は 1/0（上位ビットから）
+                    For i = 5 To 0 Step -1
+                        If data1 And (2 ^ i) Then
+                            s = s & "-"
+                        ElseIf data2 And (2 ^ i) Then
+                            s = s & "1"
+                        Else
+                            s = s & "0"
+                        End If
+                    Next i
+                Case DefBeep
+                    s = beep.ComboOnnkai.Items(data1)
+                Case DefTempCheck
+                    s = data1 & vbCrLf & tempcheck.ComboCompare.Items(data2)
+                Case DefTempLog
+                    s = CStr(data1)
+                Case DefWatchCheck
+                    i = data1 * 256 + data2
+                    s = ((i And &H7C0) \ 64) & ":" & Format(i And &H3F, "00") & vbCrLf & watchcheck.ComboCompare.Items((i And &HF800) \ 2048)
+                Case DefTextVisible
+                    Do While n < DefExSize AndAlso ex_get(data1, n, buf) = -1 AndAlso buf(16) <> 0
+                        s = s & ChrW(buf(16))
+                        n = n + 1
+                    Loop
+                Case DefTimerSleep
+                    s = data1 & "秒"
+            End Select
+        Catch ex As ArgumentException
+            s = ""
+        End Try
         Return s
     End Function
 #End Region

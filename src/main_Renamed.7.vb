@@ -95,6 +95,7 @@ Partial Public Class main_Renamed
     '盤面と拡張情報を書き込む。成功したら -1
     Private Function file_save(ByVal fname As String) As Integer
         Dim ix, iy As Integer
+        Dim line(21) As Object
         Try
             FileOpen(1, fname, OpenMode.Output)
         Catch
@@ -106,11 +107,12 @@ Partial Public Class main_Renamed
             Next ix
         Next iy
         For ix = 0 To 99
-            Write(1, iExID(ix), iExNum(ix))
+            line(0) = iExID(ix)
+            line(1) = iExNum(ix)
             For iy = 0 To 19
-                Write(1, iExData(ix, iy))
+                line(2 + iy) = iExData(ix, iy)
             Next iy
-            WriteLine(1)
+            WriteLine(1, line)
         Next ix
         FileClose(1)
         Return -1
