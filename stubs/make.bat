@@ -7,4 +7,4 @@ if [ ! -f "$dir/block.h" ]; then
     echo "make.bat: no block.h in $dir" >&2
     exit 1
 fi
-echo "$@" >> "$dir/make.log"
+printf '%s\n' "$*" >> "$dir/make.log"

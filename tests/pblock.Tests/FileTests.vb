@@ -12,7 +12,8 @@ Public Class FileTests
                         Return t.GetField(n, BindingFlags.NonPublic Or BindingFlags.Instance)
                     End Function
         Dim form As Form = field(dialog.GetType(), "form").GetValue(dialog)
-        OnShown(form, Sub(f)
+        dialog.InitialDirectory = Folder
+        WhenVisible(form, Sub(f)
                           CType(field(GetType(FileDialog), "fileNameComboBox").GetValue(dialog), ComboBox).Text = name
                           CType(field(GetType(FileDialog), "openSaveButton").GetValue(dialog), Button).PerformClick()
                       End Sub)

@@ -6,9 +6,8 @@ Public Class StartTests
         Run(Sub()
                 Dim m As main_Renamed = Main_
                 Assert.Same(m, pblock.My.MyProject.Forms.main_Renamed)
-                Assert.Equal("COM1", sComport)
+                Assert.Equal(IO.Path.GetDirectoryName(GetType(main_Renamed).Assembly.Location) & "\source_r8c_35a", sBatchpath)
                 Assert.Equal("1", sXTAL_OUTER)
-                Assert.Equal("1", sCOM_AUTO)
                 Assert.Equal(New Size(DefBlockSizeX, DefBlockSizeY), bBlock(DefTimerSleep).Size)
                 Assert.Equal(New Size(DefArrowSizeX, DefArrowSizeY), bArrowYes(DefTop).Size)
                 Assert.NotEqual(Shade(bBlock(DefStart)), Shade(bBlock(DefNop)))

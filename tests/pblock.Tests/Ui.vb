@@ -13,6 +13,7 @@ Public Module Ui
     Public ReadOnly Ports As String = IO.Path.Combine(Folder, "ports")
     Public ReadOnly Messages As New List(Of String)
     Private ReadOnly answers As New Queue(Of DialogResult)
+    Private ReadOnly waiting As New List(Of Tuple(Of Form, Action(Of Form)))
     Private main As main_Renamed
     Private failure As Exception
     Private ticker As Windows.Forms.Timer
@@ -29,6 +30,7 @@ Public Module Ui
             Return
         End If
         IO.Directory.CreateDirectory(Ports)
+        AddHandler AppDomain.CurrentDomain.ProcessExit, Sub() IO.Directory.Delete(Folder, True)
         Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Folder)
         Environment.SetEnvironmentVariable("PBLOCK_PORTS", Ports)
         Dim t As New Thread(Sub() pblock.My.MyApplication.Main(New String() {}))
@@ -76,21 +78,27 @@ Public Module Ui
         End If
     End Sub
 
-    ''' <summary>Runs action in the dialog once it has been activated and has set its controls.</summary>
+    ''' <summary>
+    ''' Runs action in the dialog once it shows and has set its controls in Activated. Where the window
+    ''' manager has not activated it by then (it does not always, under Xvfb), the test raises Activated
+    ''' as the activation would.
+    ''' </summary>
     Public Sub OnShown(Of T As Form)(ByVal dialog As T, ByVal action As Action(Of T))
-        Dim h As EventHandler = Nothing
-        h = Sub(s, e)
-                RemoveHandler dialog.Activated, h
-                dialog.BeginInvoke(New MethodInvoker(Sub()
-                                                         Try
-                                                             action(dialog)
-                                                         Catch ex As Exception
-                                                             If failure Is Nothing Then failure = ex
-                                                             dialog.Close()
-                                                         End Try
-                                                     End Sub))
-            End Sub
+        Dim activated As Boolean = False
+        Dim h As EventHandler = Sub(s, e) activated = True
         AddHandler dialog.Activated, h
+        WhenVisible(dialog, Sub(f)
+                                RemoveHandler dialog.Activated, h
+                                If Not activated Then
+                                    Raise(dialog, "Activated", EventArgs.Empty)
+                                End If
+                                action(dialog)
+                            End Sub)
+    End Sub
+
+    ''' <summary>Runs action in the form once it shows, whether or not it is activated.</summary>
+    Public Sub WhenVisible(ByVal form As Form, ByVal action As Action(Of Form))
+        waiting.Add(Tuple.Create(form, action))
     End Sub
 
     ''' <summary>The answers for the next message boxes, in turn; a box with none left gets OK.</summary>
@@ -101,6 +109,17 @@ Public Module Ui
     End Sub
 
     Private Sub AnswerMessageBoxes(ByVal sender As Object, ByVal e As EventArgs)
+        For Each w In waiting.Where(Function(x) x.Item1.Visible).ToArray()
+            waiting.Remove(w)
+            w.Item1.BeginInvoke(New MethodInvoker(Sub()
+                                                      Try
+                                                          w.Item2.Invoke(w.Item1)
+                                                      Catch ex As Exception
+                                                          If failure Is Nothing Then failure = ex
+                                                          w.Item1.Close()
+                                                      End Try
+                                                  End Sub))
+        Next
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
             If f.GetType().Name = "MessageBoxForm" AndAlso f.Visible AndAlso f.Tag Is Nothing Then
                 f.Tag = "answered"
@@ -110,9 +129,12 @@ Public Module Ui
         Next
     End Sub
 
-    ''' <summary>A new grid with nothing selected, no edits and no message left over.</summary>
+    ''' <summary>A new grid with nothing selected, no edits, the first settings and no message left over.</summary>
     Public Sub Reset()
         Run(Sub()
+                sComport = "COM1"
+                sXTAL_OUTER = "1"
+                sCOM_AUTO = "1"
                 SetField(main, "iEditState", 0)
                 main.mnu_new.PerformClick()
                 Messages.Clear()
