@@ -30,7 +30,6 @@ Public Module Ui
             Return
         End If
         IO.Directory.CreateDirectory(Ports)
-        AddHandler AppDomain.CurrentDomain.ProcessExit, Sub() IO.Directory.Delete(Folder, True)
         Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Folder)
         Environment.SetEnvironmentVariable("PBLOCK_PORTS", Ports)
         Dim t As New Thread(Sub() pblock.My.MyApplication.Main(New String() {}))
