@@ -165,6 +165,19 @@ Partial Public Class main_Renamed
         Picture1.Top = -e.NewValue
         iVScroll = e.NewValue
     End Sub
+
+    'ホイールは選ばれているスクロールバーを動かす（Mono のスクロールバーはホイールで動かないため）
+    Private Sub Scroll_MouseWheel(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles HScroll1.MouseWheel, VScroll1.MouseWheel
+        Dim bar As ScrollBar = sender
+        Dim args As New ScrollEventArgs(ScrollEventType.SmallIncrement, bar.Value, _
+            Math.Min(Math.Max(bar.Value - bar.SmallChange * e.Delta \ 120, bar.Minimum), bar.Maximum - bar.LargeChange + 1))
+        bar.Value = args.NewValue
+        If bar Is HScroll1 Then
+            HScroll1_Scroll(bar, args)
+        Else
+            VScroll1_Scroll(bar, args)
+        End If
+    End Sub
 #End Region
 
 #Region "描画"

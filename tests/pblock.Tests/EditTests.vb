@@ -163,6 +163,10 @@ Public Class EditTests
                 Assert.Equal(0, iType(2, 1))
                 Raise(Main_, "KeyDown", New KeyEventArgs(Keys.Space))
                 Assert.Same(Main_.HScroll1, Main_.ActiveControl)
+                Dim before As Integer = Main_.HScroll1.Value
+                Raise(Main_.HScroll1, "MouseWheel", New MouseEventArgs(MouseButtons.None, 0, 0, 0, -240))
+                Assert.Equal({before + 40, -(before + 40)}, {Main_.HScroll1.Value, Main_.Picture1.Left})
+                Raise(Main_.HScroll1, "MouseWheel", New MouseEventArgs(MouseButtons.None, 0, 0, 0, 240))
                 Raise(Main_, "KeyUp", New KeyEventArgs(Keys.Space))
                 Assert.Same(Main_.VScroll1, Main_.ActiveControl)
             End Sub)
