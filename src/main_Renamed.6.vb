@@ -94,7 +94,7 @@ Partial Public Class main_Renamed
     End Sub
 
     Private Sub Buttons_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        Dim p As Point = Control.MousePosition
+        Dim p As Point = Control.MousePosition     '離したときの e.Location は Mono ではボタンの外で正しくない
         Dim state As Integer = iMouseState
 
         iMouseState = DefMouseNone
