@@ -181,6 +181,12 @@ Partial Public Class main_Renamed
 #End Region
 
 #Region "描画"
+    'Refresh は孫の Picture1 も描き直す（Mono の Invalidate(True) は子の子まで届かないため）
+    Public Overrides Sub Refresh()
+        Picture1.Invalidate()
+        MyBase.Refresh()
+    End Sub
+
     Private Sub Picture1_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Picture1.Paint
         grid_draw(e.Graphics, 0, 0, 19, 19)
 

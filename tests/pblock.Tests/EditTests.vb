@@ -51,8 +51,11 @@ Public Class EditTests
         Reset()
         Run(Sub()
                 Lay()
+                Dim drawn As Boolean = False
+                AddHandler Main_.Picture1.Invalidated, Sub() drawn = True
                 Click(2, 1)
                 Assert.Equal({New Point(2, 1)}, Selected())
+                Assert.True(drawn)
                 Click(9, 9)
                 Assert.Equal({New Point(9, 9)}, Selected())
                 Mouse("MouseMove", MouseButtons.None, 100, 50)
