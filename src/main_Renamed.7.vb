@@ -169,6 +169,7 @@ Partial Public Class main_Renamed
 
         e.Graphics.TranslateTransform(e.MarginBounds.Left - 80 * x1, e.MarginBounds.Top - 80 * y1)
         grid_draw(e.Graphics, x1, y1, Math.Min(x1 + cols, 20) - 1, Math.Min(y1 + rows, 20) - 1)
+        e.Graphics.ResetTransform()     'Mono は次のページにも同じ Graphics を使う
 
         currentPage = currentPage + 1
         e.HasMorePages = currentPage < across * ((20 + rows - 1) \ rows)

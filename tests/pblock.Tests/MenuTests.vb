@@ -14,15 +14,17 @@ Public Class MenuTests
                 iType(19, 19) = DefBeep
                 Dim doc As PrintDocument = GetField(Main_, "_PrintDocument1")
                 Dim more As Boolean = True
-                Do While more And pages.Count < 50
-                    Dim b As New Bitmap(850, 1100)
-                    Using g As Graphics = Graphics.FromImage(b)
+                Dim b As New Bitmap(850, 1100)
+                Using g As Graphics = Graphics.FromImage(b)     'as Mono prints: one Graphics for all pages
+                    Do While more And pages.Count < 50
+                        g.Clear(Color.White)
                         Dim e As New PrintPageEventArgs(g, New Rectangle(100, 100, 650, 900), New Rectangle(0, 0, 850, 1100), Nothing)
                         Raise(doc, "PrintPage", e)
                         more = e.HasMorePages
-                    End Using
-                    pages.Add(b)
-                Loop
+                        g.Flush()
+                        pages.Add(b.Clone())
+                    Loop
+                End Using
                 Assert.Equal(0, GetField(Main_, "currentPage"))
             End Sub)
         ' 7 columns and 11 rows of cells a page: 3 pages across, 2 down
