@@ -220,6 +220,7 @@ Partial Public Class main_Renamed
         Dim yy As Integer = 80 * y
 
         If type < DefStart Or DefTimerSleep < type Then
+            If selected Then g.DrawImage(bSelect, 16 + xx, 16 + yy, DefBlockSizeX, DefBlockSizeY) '空きマスの選択中の印
             Exit Sub
         End If
 

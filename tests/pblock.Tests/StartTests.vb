@@ -40,8 +40,11 @@ Public Class StartTests
                 iYes(3, 2) = DefTop
                 iSel(3, 2) = True
                 iType(1, 0) = DefNop
+                iSel(5, 5) = True
                 Dim b As New Bitmap(Main_.Picture1.Width, Main_.Picture1.Height)
                 Main_.Picture1.DrawToBitmap(b, New Rectangle(0, 0, b.Width, b.Height))
+                Assert.NotEqual(Color.Gray.ToArgb(), b.GetPixel(16 + 400 + 4, 16 + 400 + 4).ToArgb())
+                Assert.Equal(Color.Gray.ToArgb(), b.GetPixel(16 + 480 + 4, 16 + 400 + 4).ToArgb())
                 Assert.Equal(Shade(bBlock(DefNop)), b.GetPixel(16 + 80 + 4, 16 + 4))
                 Assert.Equal(Shade(bArrowNorm(0)), b.GetPixel(32 + 240 + 8, 160 + 8))
                 Assert.NotEqual(Shade(bBlock(DefBeep)), b.GetPixel(16 + 240 + 4, 16 + 160 + 4))
