@@ -74,6 +74,7 @@ Partial Public Class main_Renamed
 			Next ix
 		Next iy
 
+        iEditState = 1                                                  '編集中
 		Refresh()
 	End Sub
 #End Region
@@ -270,6 +271,7 @@ Partial Public Class main_Renamed
             Next ix
         Next iy
 
+        iEditState = 1                                                  '編集中
         Refresh()
     End Sub
 #End Region

@@ -176,6 +176,22 @@ Public Class EditTests
     End Sub
 
     <Theory>
+    <InlineData(Keys.Delete)>
+    <InlineData(Keys.Control Or Keys.X)>
+    Public Sub DeleteAndCut_MarkASavedGridEdited(ByVal key As Keys)
+        Reset()
+        Answer(DialogResult.Cancel)
+        Run(Sub()
+                Lay()
+                iSel(2, 1) = True
+                Raise(Main_, "KeyDown", New KeyEventArgs(key))
+                Main_.mnu_new.PerformClick()
+                Assert.Equal({0, DefBeep}, {iType(2, 1), iType(3, 1)})
+            End Sub)
+        Assert.Equal({"変更を保存しますか？"}, Messages)
+    End Sub
+
+    <Theory>
     <InlineData(DialogResult.Yes)>
     <InlineData(DialogResult.No)>
     Public Sub Paste_OverflowAndReplaceAsk(ByVal reply As DialogResult)
