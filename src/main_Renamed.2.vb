@@ -74,17 +74,20 @@ Partial Public Class main_Renamed
             iRectUpX = -1
             iRectUpY = -1
             ' In state 2 the iMove buffers hold a copy of a region taken from the grid at iMoveX1,
-            ' iMoveY1. Writing it back restores every field of each cell, including its selection
-            ' mark. The region must lie inside the grid arrays.
+            ' iMoveY1. Writing it back restores every field of each lifted cell (iMoveSel), including
+            ' its selection mark; unselected cells in the region stayed on the grid. The region must
+            ' lie inside the grid arrays.
             If iMouseState = 2 Then
                 For y = 0 To iMoveSizeY - 1
                     For x = 0 To iMoveSizeX - 1
-                        iType(iMoveX1 + x, iMoveY1 + y) = iMoveType(x, y)
-                        iYes(iMoveX1 + x, iMoveY1 + y) = iMoveYes(x, y)
-                        iNo(iMoveX1 + x, iMoveY1 + y) = iMoveNo(x, y)
-                        iData1(iMoveX1 + x, iMoveY1 + y) = iMoveData1(x, y)
-                        iData2(iMoveX1 + x, iMoveY1 + y) = iMoveData2(x, y)
-                        iSel(iMoveX1 + x, iMoveY1 + y) = iMoveSel(x, y)
+                        If iMoveSel(x, y) = True Then
+                            iType(iMoveX1 + x, iMoveY1 + y) = iMoveType(x, y)
+                            iYes(iMoveX1 + x, iMoveY1 + y) = iMoveYes(x, y)
+                            iNo(iMoveX1 + x, iMoveY1 + y) = iMoveNo(x, y)
+                            iData1(iMoveX1 + x, iMoveY1 + y) = iMoveData1(x, y)
+                            iData2(iMoveX1 + x, iMoveY1 + y) = iMoveData2(x, y)
+                            iSel(iMoveX1 + x, iMoveY1 + y) = iMoveSel(x, y)
+                        End If
                     Next x
                 Next y
             End If

@@ -15,7 +15,7 @@ Partial Public Class main_Renamed
 
 #Region "pictureBox移動時の処理"
     Private Sub Picture1_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Picture1.MouseMove
-        Dim g1 As New GraphicsPath
+        Dim g1 As GraphicsPath
 
         scroll_select()
 
@@ -61,12 +61,14 @@ Partial Public Class main_Renamed
             If iMouseState = 2 Then
                 For j = 0 To iMoveSizeY - 1
                     For i = 0 To iMoveSizeX - 1
-                        iType(iMoveX1 + i, iMoveY1 + j) = iMoveType(i, j)
-                        iYes(iMoveX1 + i, iMoveY1 + j) = iMoveYes(i, j)
-                        iNo(iMoveX1 + i, iMoveY1 + j) = iMoveNo(i, j)
-                        iData1(iMoveX1 + i, iMoveY1 + j) = iMoveData1(i, j)
-                        iData2(iMoveX1 + i, iMoveY1 + j) = iMoveData2(i, j)
-                        iSel(iMoveX1 + i, iMoveY1 + j) = iMoveSel(i, j)
+                        If iMoveSel(i, j) = True Then
+                            iType(iMoveX1 + i, iMoveY1 + j) = iMoveType(i, j)
+                            iYes(iMoveX1 + i, iMoveY1 + j) = iMoveYes(i, j)
+                            iNo(iMoveX1 + i, iMoveY1 + j) = iMoveNo(i, j)
+                            iData1(iMoveX1 + i, iMoveY1 + j) = iMoveData1(i, j)
+                            iData2(iMoveX1 + i, iMoveY1 + j) = iMoveData2(i, j)
+                            iSel(iMoveX1 + i, iMoveY1 + j) = iMoveSel(i, j)
+                        End If
                     Next i
                 Next j
             End If
@@ -159,6 +161,7 @@ Partial Public Class main_Renamed
 
                 Dim imp As Integer
                 imp = 0
+                g1 = New GraphicsPath
 
                 For j = 0 To iMoveSizeY - 1
                     For i = 0 To iMoveSizeX - 1
@@ -299,6 +302,7 @@ Partial Public Class main_Renamed
                     Next i
                 Next j
                 ToolStripProgressBar1.Value = 0
+                g1.Dispose()                'Region は図形を複製して持つ
 
                 ' The extra 16 px leaves room for connector tabs that reach past the last row or
                 ' column, such as the right tab at 80+xx.
@@ -378,12 +382,14 @@ Partial Public Class main_Renamed
             If iMouseState = 2 Then
                 For j = 0 To iMoveSizeY - 1
                     For i = 0 To iMoveSizeX - 1
-                        iType(iMoveX1 + i, iMoveY1 + j) = iMoveType(i, j)
-                        iYes(iMoveX1 + i, iMoveY1 + j) = iMoveYes(i, j)
-                        iNo(iMoveX1 + i, iMoveY1 + j) = iMoveNo(i, j)
-                        iData1(iMoveX1 + i, iMoveY1 + j) = iMoveData1(i, j)
-                        iData2(iMoveX1 + i, iMoveY1 + j) = iMoveData2(i, j)
-                        iSel(iMoveX1 + i, iMoveY1 + j) = iMoveSel(i, j)
+                        If iMoveSel(i, j) = True Then
+                            iType(iMoveX1 + i, iMoveY1 + j) = iMoveType(i, j)
+                            iYes(iMoveX1 + i, iMoveY1 + j) = iMoveYes(i, j)
+                            iNo(iMoveX1 + i, iMoveY1 + j) = iMoveNo(i, j)
+                            iData1(iMoveX1 + i, iMoveY1 + j) = iMoveData1(i, j)
+                            iData2(iMoveX1 + i, iMoveY1 + j) = iMoveData2(i, j)
+                            iSel(iMoveX1 + i, iMoveY1 + j) = iMoveSel(i, j)
+                        End If
                     Next i
                 Next j
             End If
@@ -503,12 +509,14 @@ Partial Public Class main_Renamed
                 If msg = 7 Then
                     For j = 0 To iMoveSizeY - 1
                         For i = 0 To iMoveSizeX - 1
-                            iType(iMoveX1 + i, iMoveY1 + j) = iMoveType(i, j)
-                            iYes(iMoveX1 + i, iMoveY1 + j) = iMoveYes(i, j)
-                            iNo(iMoveX1 + i, iMoveY1 + j) = iMoveNo(i, j)
-                            iData1(iMoveX1 + i, iMoveY1 + j) = iMoveData1(i, j)
-                            iData2(iMoveX1 + i, iMoveY1 + j) = iMoveData2(i, j)
-                            iSel(iMoveX1 + i, iMoveY1 + j) = iMoveSel(i, j)
+                            If iMoveSel(i, j) = True Then
+                                iType(iMoveX1 + i, iMoveY1 + j) = iMoveType(i, j)
+                                iYes(iMoveX1 + i, iMoveY1 + j) = iMoveYes(i, j)
+                                iNo(iMoveX1 + i, iMoveY1 + j) = iMoveNo(i, j)
+                                iData1(iMoveX1 + i, iMoveY1 + j) = iMoveData1(i, j)
+                                iData2(iMoveX1 + i, iMoveY1 + j) = iMoveData2(i, j)
+                                iSel(iMoveX1 + i, iMoveY1 + j) = iMoveSel(i, j)
+                            End If
                         Next i
                     Next j
                     Picture3.Enabled = False

@@ -299,6 +299,7 @@ Partial Public Class main_Renamed
             ' they run.
             FileOpen(1, cFileName, OpenMode.Output)     'ファイルを開きます
         Catch
+            MsgBox("block.h を作成できません")
             Exit Sub
         End Try
         Print(1, "#define XTAL_OUTER " & sXTAL_OUTER & vbCrLf)            '水晶発信器周波数
@@ -357,10 +358,10 @@ Partial Public Class main_Renamed
         cPath = cPath & sComport                                  'ＣＯＭ１
 
         Try
-            ' Shell does not wait for the batch to finish, and a launch failure is silently
-            ' ignored.
+            ' Shell does not wait for the batch to finish; a launch failure is shown.
             Shell(cPath, AppWinStyle.NormalFocus)
         Catch
+            MsgBox("make.bat を起動できません")
         End Try
     End Sub
 
@@ -445,12 +446,14 @@ Partial Public Class main_Renamed
 			If iMouseState = 2 Then                                 '移動しているときに止めたとき
 				For i_y = 0 To iMoveSizeY - 1
 					For i_x = 0 To iMoveSizeX - 1
-						iType(iMoveX1 + i_x, iMoveY1 + i_y) = iMoveType(i_x, i_y)                       '設定をコピー
-						iYes(iMoveX1 + i_x, iMoveY1 + i_y) = iMoveYes(i_x, i_y)                         '設定をコピー
-						iNo(iMoveX1 + i_x, iMoveY1 + i_y) = iMoveNo(i_x, i_y)                           '設定をコピー
-						iData1(iMoveX1 + i_x, iMoveY1 + i_y) = iMoveData1(i_x, i_y)                     '設定をコピー
-						iData2(iMoveX1 + i_x, iMoveY1 + i_y) = iMoveData2(i_x, i_y)                     '設定をコピー
-						iSel(iMoveX1 + i_x, iMoveY1 + i_y) = iMoveSel(i_x, i_y)                         '選択状態をコピー
+						If iMoveSel(i_x, i_y) = True Then
+							iType(iMoveX1 + i_x, iMoveY1 + i_y) = iMoveType(i_x, i_y)                       '設定をコピー
+							iYes(iMoveX1 + i_x, iMoveY1 + i_y) = iMoveYes(i_x, i_y)                         '設定をコピー
+							iNo(iMoveX1 + i_x, iMoveY1 + i_y) = iMoveNo(i_x, i_y)                           '設定をコピー
+							iData1(iMoveX1 + i_x, iMoveY1 + i_y) = iMoveData1(i_x, i_y)                     '設定をコピー
+							iData2(iMoveX1 + i_x, iMoveY1 + i_y) = iMoveData2(i_x, i_y)                     '設定をコピー
+							iSel(iMoveX1 + i_x, iMoveY1 + i_y) = iMoveSel(i_x, i_y)                         '選択状態をコピー
+						End If
 					Next i_x
 				Next i_y
 			End If

@@ -92,14 +92,14 @@ Public Class EditTests
         Run(Sub()
                 Lay()
                 iSel(2, 1) = True
-                iSel(3, 1) = True
+                iSel(6, 6) = True       ' the lifted box (2,1)-(6,6) holds the unselected beep
                 Drag(2, 1, 19, 0, True)
             End Sub)
         Assert.Equal({"ブロックがはみ出ますが移動しますか？"}, Messages)
         If reply = DialogResult.Yes Then
-            Assert.Equal({0, DefNop, 0}, {iType(2, 1), iType(19, 0), iType(3, 1)})
+            Assert.Equal({0, DefNop, DefBeep, 5}, {iType(2, 1), iType(19, 0), iType(3, 1), iData1(3, 1)})
         Else
-            Assert.Equal({DefNop, DefBeep, 0}, {iType(2, 1), iType(3, 1), iType(19, 0)})
+            Assert.Equal({DefNop, DefBeep, 5, DefLabel, 0}, {iType(2, 1), iType(3, 1), iData1(3, 1), iType(6, 6), iType(19, 0)})
         End If
     End Sub
 
@@ -124,13 +124,16 @@ Public Class EditTests
         Run(Sub()
                 Lay()
                 iSel(2, 1) = True
-                Drag(2, 1, 8, 8, False)
-                Mouse("MouseDown", MouseButtons.Right, 48 + 80 * 8, 48 + 80 * 8)
-                Assert.Equal({DefNop, 0}, {iType(2, 1), iType(8, 8)})
-                Drag(2, 1, 8, 8, False)
-                Raise(Main_, "KeyDown", New KeyEventArgs(Keys.Escape))
-                Assert.False(Main_.Picture3.Visible)
-                Assert.Equal({DefNop, 0}, {iType(2, 1), iType(8, 8)})
+                iSel(6, 6) = True       ' the lifted box (2,1)-(6,6) holds the unselected beep
+                For Each cancel As Action In {Sub() Mouse("MouseDown", MouseButtons.Right, 48 + 80 * 8, 48 + 80 * 8),
+                                              Sub() Mouse("MouseMove", MouseButtons.None, 48 + 80 * 9, 48 + 80 * 8),
+                                              Sub() Mouse("MouseUp", MouseButtons.Right, 48 + 80 * 8, 48 + 80 * 8),
+                                              Sub() Raise(Main_, "KeyDown", New KeyEventArgs(Keys.Escape))}
+                    Drag(2, 1, 8, 8, False)
+                    cancel()
+                    Assert.False(Main_.Picture3.Visible)
+                    Assert.Equal({DefNop, DefBeep, 5, DefLabel, 0}, {iType(2, 1), iType(3, 1), iData1(3, 1), iType(6, 6), iType(8, 8)})
+                Next
             End Sub)
     End Sub
 
