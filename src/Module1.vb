@@ -191,6 +191,8 @@ Module Module1
                 Throw New CommException("COMポートのタイムアウト設定を変更できません")
             End If
         Catch ex As Exception
+            ' A port that opened but could not be set up is released again.
+            If TypeOf ex Is CommException AndAlso hSerialPort.ToInt32 <> -1 Then CloseHandle(hSerialPort)
             result = 0
         End Try
         Return result

@@ -100,6 +100,7 @@ Public Class dotvisible
         'ドット設定
         'パターンデータ取得
         If main_Renamed.ex_check() = 0 Then
+            g.Dispose()
             Me.Close()
             Exit Sub
         End If
@@ -108,7 +109,8 @@ Public Class dotvisible
             pat(i) = 0
         Next
 
-        Call main_Renamed.ex_get(iData1(iX, iY), 0, pat)
+        ' Only a dot block's iData1 names its pattern; any other block opens with no dots set.
+        If iType(iX, iY) = 12 Then Call main_Renamed.ex_get(iData1(iX, iY), 0, pat)
 
         For x = 0 To 15
             For y = 15 To 0 Step -1
@@ -120,6 +122,7 @@ Public Class dotvisible
                 End If
             Next
         Next
+        g.Dispose()
 
         '///////////////////////////////////////////////////////////////////////////////////////////////////////////
         '取得用
@@ -179,14 +182,15 @@ Public Class dotvisible
     Private Sub PictureDot_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureDot.MouseMove
         Dim g As System.Drawing.Graphics = System.Drawing.Graphics.FromImage(_bmp)
         If e.Button = Windows.Forms.MouseButtons.Left Then
-            ' The mouse position is mapped to a 10-pixel cell; e.X = 37 gives CInt(3.2) = 3 and a
+            ' The mouse position is mapped to a 10-pixel cell; e.X = 37 gives 37 \ 10 = 3 and a
             ' circle at 31.
-            g.FillEllipse(Brushes.Red, 10 * (CInt(e.X / 10 - 0.5)) + 1, 10 * (CInt(e.Y / 10 - 0.5)) + 1, 8, 8)
+            g.FillEllipse(Brushes.Red, 10 * (e.X \ 10) + 1, 10 * (e.Y \ 10) + 1, 8, 8)
 
         End If
         If e.Button = Windows.Forms.MouseButtons.Right Then
-            g.FillEllipse(Brushes.Gray, 10 * (CInt(e.X / 10 - 0.5)) + 1, 10 * (CInt(e.Y / 10 - 0.5)) + 1, 8, 8)
+            g.FillEllipse(Brushes.Gray, 10 * (e.X \ 10) + 1, 10 * (e.Y \ 10) + 1, 8, 8)
         End If
+        g.Dispose()
 
         PictureDot.Invalidate()
     End Sub
@@ -206,6 +210,7 @@ Public Class dotvisible
                 g.FillEllipse(Brushes.Gray, 10 * x + 1, 10 * y + 1, 8, 8)
             Next
         Next
+        g.Dispose()
 
         PictureDot.Invalidate()
 

@@ -96,15 +96,16 @@ Partial Public Class main_Renamed
         Dim rx_str As New System.Text.ASCIIEncoding()
         Dim com_str As Encoding = Encoding.GetEncoding(1252)
 
-        ' Sends "t" and then six digits HHMMSS. For example, 14:05:09 gives t,1,4,0,5,0,9. Int
-        ' truncates the Double from "/", so 14 / 10 = 1.4 becomes 1.
+        ' Sends "t" and then six digits HHMMSS, all from one reading of the clock. For example,
+        ' 14:05:09 gives t,1,4,0,5,0,9. Int truncates the Double from "/", so 14 / 10 = 1.4 becomes 1.
+        Dim tNow As Date = Now
         time(0) = "t"
-        time(1) = Int(Hour(Now) / 10).ToString
-        time(2) = (Hour(Now) Mod 10).ToString
-        time(3) = Int(Minute(Now) / 10).ToString
-        time(4) = (Minute(Now) Mod 10).ToString
-        time(5) = Int(Second(Now) / 10).ToString
-        time(6) = (Second(Now) Mod 10).ToString
+        time(1) = Int(Hour(tNow) / 10).ToString
+        time(2) = (Hour(tNow) Mod 10).ToString
+        time(3) = Int(Minute(tNow) / 10).ToString
+        time(4) = (Minute(tNow) Mod 10).ToString
+        time(5) = Int(Second(tNow) / 10).ToString
+        time(6) = (Second(tNow) Mod 10).ToString
 
         ' Each character goes out as one byte under code page 1252. The board must answer with
         ' byte 42 before the next character is sent.
@@ -128,8 +129,8 @@ Partial Public Class main_Renamed
                 ret += 1
             Loop While rx(0) <> 42 And ret < 100
             ' With up to 100 reads of about 20 ms each under comm_open's timeouts, the wait gives
-            ' up after roughly two seconds.
-            If ret = 100 Then
+            ' up after roughly two seconds; a 42 on the last read still counts.
+            If rx(0) <> 42 Then
                 MsgBox("時刻を合わせられません")
                 comm_close()
                 Exit Sub

@@ -63,6 +63,7 @@ Public Class textvisible
             ' through.
             c.Clear(Color.White)
             c.DrawString(ChrW(iFont(16)), s, Brushes.Black, 0, 0, g)
+            s.Dispose()
             For k = 0 To 15
                 iFont(k) = 0
                 For i = 15 To 0 Step -1
@@ -79,10 +80,12 @@ Public Class textvisible
             Next k
             ' On failure the dialog closes without writing any block fields.
             If main_Renamed.ex_put(iSubData1, n, iFont) = False Then 'iSubData1(参照渡し)
+                c.Dispose()
                 Me.Close()
                 Exit Sub
             End If
         Next n
+        c.Dispose()
 
         ' Block fields are written only after every character has been stored.
         iType(iX, iY) = iSubType
@@ -126,6 +129,7 @@ Public Class textvisible
         Dim c As Graphics = Graphics.FromImage(_bmp)
         Dim i, n As Integer
 
+        c.Dispose()
         If main_Renamed.ex_check = False Then  '領域割り当てチェック
             Me.Close()
             Return
@@ -138,8 +142,9 @@ Public Class textvisible
             For i = 0 To 19
                 iFont(i) = 0
             Next i
-            ' Reads stop at a zero character code or after 100 entries.
-            Call main_Renamed.ex_get(iData1(iX, iY), n, iFont)
+            ' Reads stop at a zero character code or after 100 entries. Only a text block's iData1
+            ' names its text; any other block opens with an empty box.
+            If iType(iX, iY) = 13 Then Call main_Renamed.ex_get(iData1(iX, iY), n, iFont)
             n = n + 1
             TextBox1.Text = TextBox1.Text & ChrW(iFont(16))
         Loop While ((iFont(16) <> 0) And ((n < 100)))

@@ -217,6 +217,17 @@ Public Class DialogTests
                                                          Assert.Equal("AB", d.TextBox1.Text)
                                                          Assert.Equal("ループ", d.ComboScrollType.Text)
                                                      End Sub)
+        ' Opened on another block type, the text and dot dialogs start empty, whatever its iData1 names.
+        Run(Sub()
+                iType(5, 1) = DefBeep
+                iData1(5, 1) = iData1(4, 1)
+            End Sub)
+        Put(DefTextVisible, 5, 1, Function() F.Forms.textvisible, Sub(d) Assert.Equal("", d.TextBox1.Text))
+        Put(DefDotVisible, 4, 1, Function() F.Forms.dotvisible, Sub(d)
+                                                                    Dim b As New Bitmap(160, 160)
+                                                                    d.PictureDot.DrawToBitmap(b, New Rectangle(0, 0, 160, 160))
+                                                                    Assert.DoesNotContain(Color.Red.ToArgb(), From i In Enumerable.Range(0, 256) Select b.GetPixel(10 * (i Mod 16) + 5, 10 * (i \ 16) + 5).ToArgb())
+                                                                End Sub)
     End Sub
 
     <Fact>
