@@ -167,7 +167,7 @@ Public Class watchcheck
     Private Sub Picture1_Paint(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.PaintEventArgs) Handles Picture1.Paint
         Dim Graphics As System.Drawing.Graphics = eventArgs.Graphics
         ' The preview draws the working copies, not the stored cell.
-        main_Renamed.block_change(Graphics, 0, 0, iSubType, iSubYes, iSubNo, iSubData1, iSubData2, False)
+        main.block_change(Graphics, 0, 0, iSubType, iSubYes, iSubNo, iSubData1, iSubData2, False)
     End Sub
 
 End Class

@@ -104,7 +104,7 @@ Public Class beep
 
         ' The preview is drawn from the pending values, not the grid, so it shows choices before
         ' OK.
-        Call main_Renamed.block_change(eventArgs.Graphics, 0, 0, iSubType, iSubYes, iSubNo, iSubData1, iSubData2, False)
+        Call main.block_change(eventArgs.Graphics, 0, 0, iSubType, iSubYes, iSubNo, iSubData1, iSubData2, False)
 
     End Sub
 

@@ -52,7 +52,7 @@ Public Class dotvisible
 
 
         ' If storing the pattern returns 0, the dialog closes and the cell is left unchanged.
-        If main_Renamed.ex_put(iSubData1, 0, pat) = 0 Then
+        If main.ex_put(iSubData1, 0, pat) = 0 Then
             Me.Close()
             Exit Sub
         End If
@@ -99,7 +99,7 @@ Public Class dotvisible
         '///////////////////////////////////////////////////////////////////////////////////////////////////////////
         'ドット設定
         'パターンデータ取得
-        If main_Renamed.ex_check() = 0 Then
+        If main.ex_check() = 0 Then
             g.Dispose()
             Me.Close()
             Exit Sub
@@ -110,7 +110,7 @@ Public Class dotvisible
         Next
 
         ' Only a dot block's iData1 names its pattern; any other block opens with no dots set.
-        If iType(iX, iY) = 12 Then Call main_Renamed.ex_get(iData1(iX, iY), 0, pat)
+        If iType(iX, iY) = 12 Then Call main.ex_get(iData1(iX, iY), 0, pat)
 
         For x = 0 To 15
             For y = 15 To 0 Step -1
@@ -154,7 +154,7 @@ Public Class dotvisible
         ByVal e As System.Windows.Forms.PaintEventArgs) Handles Picture1.Paint
 
         ' The preview is drawn from the working copies, so changes show before they are saved.
-        main_Renamed.block_change(e.Graphics, 0, 0, _
+        main.block_change(e.Graphics, 0, 0, _
            iSubType, iSubYes, iSubNo, iSubData1, iSubData2, False)
 
     End Sub

@@ -57,6 +57,6 @@ Partial Public Class nop
 	Private Sub Picture1_Paint(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.PaintEventArgs) Handles Picture1.Paint
 		Dim Graphics As System.Drawing.Graphics = eventArgs.Graphics
 		' The preview draws the working values, not the stored cell.
-		main_Renamed.block_change((Graphics), 0, 0, iSubType, iSubYes, iSubNo, iSubData1, iSubData2, False)
+		main.block_change((Graphics), 0, 0, iSubType, iSubYes, iSubNo, iSubData1, iSubData2, False)
 	End Sub
 End Class

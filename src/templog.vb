@@ -89,7 +89,7 @@ Public Class templog
         With eventArgs
             ''
             ' *  Paint block images.
-            main_Renamed.block_change(.Graphics, 0, 0, iSubType, iSubYes, iSubNo, iSubData1, iSubData2, False)
+            main.block_change(.Graphics, 0, 0, iSubType, iSubYes, iSubNo, iSubData1, iSubData2, False)
         End With
     End Sub
 End Class

@@ -71,6 +71,6 @@ Public Class tempvisible
     End Sub
 
     Private Sub Picture1_Paint(sender As Object, e As PaintEventArgs) Handles Picture1.Paint
-        main_Renamed.block_change(e.Graphics, 0, 0, iSubType, iSubYes, iSubNo, iSubData1, iSubData2, False)
+        main.block_change(e.Graphics, 0, 0, iSubType, iSubYes, iSubNo, iSubData1, iSubData2, False)
     End Sub
 End Class

@@ -50,7 +50,7 @@ Public Class textvisible
             iFont(n) = 0
         Next n
         '消去
-        Call main_Renamed.ex_erase(iSubData1)
+        Call main.ex_erase(iSubData1)
 
         '書き込み
         For n = 0 To Len(TextBox1.Text) - 1
@@ -79,7 +79,7 @@ Public Class textvisible
                 Next i
             Next k
             ' On failure the dialog closes without writing any block fields.
-            If main_Renamed.ex_put(iSubData1, n, iFont) = False Then 'iSubData1(参照渡し)
+            If main.ex_put(iSubData1, n, iFont) = False Then 'iSubData1(参照渡し)
                 c.Dispose()
                 Me.Close()
                 Exit Sub
@@ -130,7 +130,7 @@ Public Class textvisible
         Dim i, n As Integer
 
         c.Dispose()
-        If main_Renamed.ex_check = False Then  '領域割り当てチェック
+        If main.ex_check = False Then  '領域割り当てチェック
             Me.Close()
             Return
         End If
@@ -144,7 +144,7 @@ Public Class textvisible
             Next i
             ' Reads stop at a zero character code or after 100 entries. Only a text block's iData1
             ' names its text; any other block opens with an empty box.
-            If iType(iX, iY) = 13 Then Call main_Renamed.ex_get(iData1(iX, iY), n, iFont)
+            If iType(iX, iY) = 13 Then Call main.ex_get(iData1(iX, iY), n, iFont)
             n = n + 1
             TextBox1.Text = TextBox1.Text & ChrW(iFont(16))
         Loop While ((iFont(16) <> 0) And ((n < 100)))
@@ -182,6 +182,6 @@ Public Class textvisible
     End Sub
 
     Private Sub Picture1_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Picture1.Paint
-        Call main_Renamed.block_change(e.Graphics, 0, 0, iSubType, iSubYes, iSubNo, iSubData1, iSubData2, False)
+        Call main.block_change(e.Graphics, 0, 0, iSubType, iSubYes, iSubNo, iSubData1, iSubData2, False)
     End Sub
 End Class

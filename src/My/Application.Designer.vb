@@ -17,7 +17,7 @@ Namespace My
 
         <Global.System.Diagnostics.DebuggerStepThroughAttribute()> _
         Protected Overrides Sub OnCreateMainForm()
-            Me.MainForm = Global.pblock.main_Renamed
+            Me.MainForm = Global.pblock.main
         End Sub
     End Class
 End Namespace

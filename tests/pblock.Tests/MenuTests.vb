@@ -34,7 +34,7 @@ Public Class MenuTests
         Assert.Equal(Shade(bBlock(DefBeep)), pages(5).GetPixel(100 + 80 * 5 + 20, 100 + 80 * 8 + 76))
     End Sub
 
-    Private Shared ReadOnly Ini As String = main_Renamed.GetSettingPath() & "\pblock.ini"
+    Private Shared ReadOnly Ini As String = main.GetSettingPath() & "\pblock.ini"
 
     <Fact>
     Public Sub Options_OkSavesTheSettingsThatTheNextStartReads_CancelKeepsThem()
@@ -77,7 +77,7 @@ Public Class MenuTests
                                              d.Close()
                                          End Sub)
                 Main_.mnu_version.PerformClick()
-                Assert.Equal("pblock " & GetType(main_Renamed).Assembly.GetName().Version.ToString(), name)
+                Assert.Equal("pblock " & GetType(main).Assembly.GetName().Version.ToString(), name)
             End Sub)
     End Sub
 End Class

@@ -4,9 +4,9 @@ Public Class StartTests
     <Fact>
     Public Sub Start_LoadsSettingsImagesAndPalette()
         Run(Sub()
-                Dim m As main_Renamed = Main_
-                Assert.Same(m, pblock.My.MyProject.Forms.main_Renamed)
-                Assert.Equal(IO.Path.GetDirectoryName(GetType(main_Renamed).Assembly.Location) & "\source_r8c_35a", sBatchpath)
+                Dim m As main = Main_
+                Assert.Same(m, pblock.My.MyProject.Forms.main)
+                Assert.Equal(IO.Path.GetDirectoryName(GetType(main).Assembly.Location) & "\source_r8c_35a", sBatchpath)
                 Assert.Equal("1", sXTAL_OUTER)
                 Assert.Equal(New Size(DefBlockSizeX, DefBlockSizeY), bBlock(DefTimerSleep).Size)
                 Assert.Equal(New Size(DefArrowSizeX, DefArrowSizeY), bArrowYes(DefTop).Size)

@@ -4,7 +4,7 @@ Imports System.Threading
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>
-''' Starts the program from its own start (My.Application with main_Renamed as MainForm) on one UI
+''' Starts the program from its own start (My.Application with main as MainForm) on one UI
 ''' thread that every test uses, runs the tests' steps there, and answers its dialogs and message
 ''' boxes. Settings and ports live in a folder of the test run's own.
 ''' </summary>
@@ -14,11 +14,11 @@ Public Module Ui
     Public ReadOnly Messages As New List(Of String)
     Private ReadOnly answers As New Queue(Of DialogResult)
     Private ReadOnly waiting As New List(Of Tuple(Of Form, Action(Of Form)))
-    Private main As main_Renamed
+    Private main As main
     Private failure As Exception
     Private ticker As Windows.Forms.Timer
 
-    Public ReadOnly Property Main_ As main_Renamed
+    Public ReadOnly Property Main_ As main
         Get
             Start()
             Return main
@@ -40,7 +40,7 @@ Public Module Ui
         Do While main Is Nothing And Now < until
             Thread.Sleep(100)
             For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
-                If TypeOf f Is main_Renamed AndAlso f.IsHandleCreated AndAlso f.Visible Then
+                If TypeOf f Is main AndAlso f.IsHandleCreated AndAlso f.Visible Then
                     main = f
                 End If
             Next

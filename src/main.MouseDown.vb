@@ -1,4 +1,4 @@
-Partial Public Class main_Renamed
+Partial Public Class main
     Inherits System.Windows.Forms.Form
 
     '***************************************************************

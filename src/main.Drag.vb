@@ -2,7 +2,7 @@ Option Explicit On
 
 Imports System.Drawing.Drawing2D
 
-Partial Public Class main_Renamed
+Partial Public Class main
     Inherits System.Windows.Forms.Form
 
     '選択範囲移動用データ

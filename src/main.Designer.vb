@@ -1,8 +1,8 @@
-Partial Class main_Renamed
+Partial Class main
 	Inherits System.Windows.Forms.Form
 #Region "Windows フォーム デザイナで生成されたコード "
 	<System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
-		Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(main_Renamed))
+		Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(main))
 		Me.MainMenu1 = New System.Windows.Forms.MenuStrip
 		Me.mnu_file = New System.Windows.Forms.ToolStripMenuItem
 		Me.mnu_new = New System.Windows.Forms.ToolStripMenuItem
@@ -470,7 +470,7 @@ Partial Class main_Renamed
 		Me.ToolStripProgressBar1.RightToLeft = System.Windows.Forms.RightToLeft.No
 		Me.ToolStripProgressBar1.Size = New System.Drawing.Size(100, 16)
 		'
-		'main_Renamed
+		'main
 		'
 		Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 12.0!)
 		Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
@@ -509,7 +509,7 @@ Partial Class main_Renamed
 		Me.KeyPreview = True
 		Me.Location = New System.Drawing.Point(DefMouseIconDrag, 57)
 		Me.MinimumSize = New System.Drawing.Size(800, 600)
-		Me.Name = "main_Renamed"
+		Me.Name = "main"
 		Me.RightToLeft = System.Windows.Forms.RightToLeft.No
 		Me.MainMenu1.ResumeLayout(False)
 		Me.MainMenu1.PerformLayout()

@@ -1,7 +1,7 @@
 Option Strict Off
 Option Explicit On
 
-Partial Public Class main_Renamed
+Partial Public Class main
     Inherits System.Windows.Forms.Form
 
     '配置するブロックの種類（パレットのクリック）とドラッグ中のブロックの種類
@@ -13,7 +13,7 @@ Partial Public Class main_Renamed
     Private ReadOnly iArrowY() As Integer = {32, 80, 48, 0}
 
 #Region "ウィンドウ生成"
-    Private Sub main_Renamed_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub main_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim i As Integer
 
         ini_open()

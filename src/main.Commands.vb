@@ -6,7 +6,7 @@ Imports VB = Microsoft.VisualBasic
 
 #End Region
 
-Partial Public Class main_Renamed
+Partial Public Class main
 	Inherits System.Windows.Forms.Form
 
 #Region "ブロック切り取り"
@@ -431,9 +431,9 @@ Partial Public Class main_Renamed
 #End Region
 
 #Region "キーダウンコード"
-	Private Sub main_Renamed_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+	Private Sub main_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
 
-		Debug.Print("main_Renamed_KeyDown")
+		Debug.Print("main_KeyDown")
 		Dim i_x, i_y As Integer
 		'移動中を止める処理
 		If e.KeyData <> Keys.Space And CType(System.Windows.Forms.Control.ModifierKeys, System.Windows.Forms.Keys) <> System.Windows.Forms.Keys.Control Or iMouseState = DefMouseIconDrag Or iMouseState = DefMouseIconDrop Then
@@ -485,7 +485,7 @@ Partial Public Class main_Renamed
 #End Region
 
 #Region "キーアップコード"
-	Private Sub main_Renamed_KeyUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyUp
+	Private Sub main_KeyUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyUp
 		If e.KeyCode = Keys.Space Then
 			Debug.Print("スペース離した")
 			iScrollState = 0
