@@ -9,7 +9,7 @@ Public Class beep
     Private iSubData1 As Integer '機能に必要な情報(その１)
     Private iSubData2 As Integer '機能に必要な情報(その２)
 
-    Private Sub ComboLabel_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ComboOnnkai.SelectedIndexChanged
+    Private Sub ComboOnnkai_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ComboOnnkai.SelectedIndexChanged
 
         iSubData1 = VB6.GetItemData(ComboOnnkai, ComboOnnkai.SelectedIndex)
         '画面を再描画
@@ -46,7 +46,7 @@ Public Class beep
     End Sub
 
     'フォームにＦｏｃｕｓが移った時
-    Private Sub label_Activated(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Activated
+    Private Sub beep_Activated(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Activated
 
         Me.Text = "X=" & CStr(iX) & " " & "Y=" & CStr(iY)
 
@@ -69,7 +69,7 @@ Public Class beep
     End Sub
 
     'フォームのロード時
-    Private Sub label_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
+    Private Sub beep_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
 
         ' Item data equals the list index, so the stored note is its position: 0 is OFF, 13 is
         ' "4ド", 37 is "6ド".

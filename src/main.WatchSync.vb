@@ -6,12 +6,6 @@ Imports System.Text
 Partial Public Class main
     Inherits System.Windows.Forms.Form
 
-    ''' <summary>
-    ''' Same value as Module1.DefDotVisible. With 13 (DefTextVisible), these are the block types
-    ''' whose iData1 holds an extension table ID.
-    ''' </summary>
-    Private Const DefMouseIconDrop As Integer = 12
-
 	''' <summary>
 	''' Returns -1 on success and 0 if ex_put fails. The first pass frees tables that no block
 	''' refers to, so the second pass only walks tables still in use.
@@ -24,14 +18,14 @@ Partial Public Class main
                 Dim Result As Integer = -1
                 For Y As Integer = 0 To Module1.DefY - 1
                     For X As Integer = 0 To Module1.DefX - 1
-                        If (Module1.iType(X, Y) = DefMouseIconDrop Or Module1.iType(X, Y) = 13) AndAlso Module1.iData1(X, Y) = Module1.iExID(Num) Then
+                        If (Module1.iType(X, Y) = Module1.DefDotVisible Or Module1.iType(X, Y) = Module1.DefTextVisible) AndAlso Module1.iData1(X, Y) = Module1.iExID(Num) Then
                             Debug.Print("テーブル番号" & Num)
                             '見つかった場合
                             Result = 0
                         End If
                     Next
                 Next
-                ' Result stays -1 only when no type 12 or 13 block anywhere on the grid carries
+                ' Result stays -1 only when no dot or text block anywhere on the grid carries
                 ' this ID.
                 If Result = -1 Then
                     '見つからなかった場合
@@ -47,10 +41,10 @@ Partial Public Class main
             If Module1.iExID(Num) <> 0 Then
                 For Y As Integer = 0 To Module1.DefY - 1
                     For X As Integer = 0 To Module1.DefX - 1
-                        If (Module1.iType(X, Y) = DefMouseIconDrop Or Module1.iType(X, Y) = 13) AndAlso Module1.iData1(X, Y) = Module1.iExID(Num) Then
+                        If (Module1.iType(X, Y) = Module1.DefDotVisible Or Module1.iType(X, Y) = Module1.DefTextVisible) AndAlso Module1.iData1(X, Y) = Module1.iExID(Num) Then
                             For YY As Integer = 0 To Module1.DefY - 1
                                 For XX As Integer = 0 To Module1.DefX - 1
-                                    If (Module1.iType(XX, YY) = DefMouseIconDrop Or Module1.iType(XX, YY) = 13) AndAlso Module1.iData1(XX, YY) = Module1.iExID(Num) Then
+                                    If (Module1.iType(XX, YY) = Module1.DefDotVisible Or Module1.iType(XX, YY) = Module1.DefTextVisible) AndAlso Module1.iData1(XX, YY) = Module1.iExID(Num) Then
                                         ' The block at (X, Y) keeps the table. Only that cell is
                                         ' skipped, so every other block sharing the ID has its
                                         ' iData1 reset and gets the copied data.

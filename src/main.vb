@@ -141,6 +141,7 @@ Partial Public Class main
     Const DefMousePictureDrag = 1
     Const DefMousePictureDrop = 2
     Const DefMouseIconDrag = 11
+    Const DefMouseIconDrop = 12
 
     Dim iEditState As Integer
 

@@ -59,7 +59,7 @@ Public Class tempcheck
 	End Sub
 	
 	
-	Private Sub timercheck_Activated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Activated
+	Private Sub tempcheck_Activated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Activated
 		Dim i As Integer
 		
 		'タイトル
@@ -86,7 +86,7 @@ Public Class tempcheck
 	End Sub
 	
 	
-	Private Sub timercheck_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+	Private Sub tempcheck_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 		Dim i As Integer
 		
 		'コンボセット
