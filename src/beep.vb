@@ -83,8 +83,8 @@ Public Class beep
 
         ' Only a cell already holding type 6 keeps its stored values. Any other block there is
         ' replaced on OK, starting from OFF and the first direction.
-        If iType(iX, iY) <> 6 Then
-            iSubType = 6
+        If iType(iX, iY) <> DefBeep Then
+            iSubType = DefBeep
             iSubYes = 0
             iSubNo = 0
             iSubData1 = 0

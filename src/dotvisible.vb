@@ -15,7 +15,7 @@ Public Class dotvisible
     ''' The bitmap holds 16×16 dots, 10 pixels each, and is the only record of the pattern; OK reads
     ''' it back pixel by pixel.
     ''' </summary>
-    Private _bmp As New System.Drawing.Bitmap(160, 160)
+    Private _bmp As New System.Drawing.Bitmap(DefDotX * DefDotPixX, DefDotY * DefDotPixY)
 
     Private Sub ComboYes_SelectedIndexChanged( _
         ByVal sender As System.Object, _
@@ -27,20 +27,20 @@ Public Class dotvisible
     Private Sub CommandOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CommandOk.Click
 
         'pattern設定
-        Dim pat(20) As Integer
+        Dim pat(DefExDataSize) As Integer
         Dim i As Integer
         ' Only pat(0) to pat(15) carry the pattern; the other entries stay zero.
-        For i = 0 To 19 '20
+        For i = 0 To DefExDataSize - 1
             pat(i) = 0
         Next
         Dim x As Integer
         Dim y As Integer
-        For x = 0 To 15
+        For x = 0 To DefDotX - 1
             pat(x) = 0
-            For y = 15 To 0 Step -1
+            For y = DefDotY - 1 To 0 Step -1
                 ' GetPixel returns an unnamed ARGB color, so it is compared with FromArgb rather
                 ' than Color.Red, which would never be equal.
-                If _bmp.GetPixel(10 * x + 5, 10 * y + 5) = System.Drawing.Color.FromArgb(255, 255, 0, 0) Then
+                If _bmp.GetPixel(DefDotPixX * x + 5, DefDotPixY * y + 5) = System.Drawing.Color.FromArgb(255, 255, 0, 0) Then
                     ' Column x becomes one word with row y as bit y; dots in rows 0 and 3 give 1 +
                     ' 8 = 9.
                     pat(x) = pat(x) + (2 ^ y)
@@ -89,7 +89,7 @@ Public Class dotvisible
     Private Sub dotvisible_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         'pattern設定
-        Dim pat(20) As Integer
+        Dim pat(DefExDataSize) As Integer
         Dim x As Integer 'x
         Dim y As Integer 'y
         Dim i As Integer
@@ -105,20 +105,20 @@ Public Class dotvisible
             Exit Sub
         End If
 
-        For i = 0 To 19 '20
+        For i = 0 To DefExDataSize - 1
             pat(i) = 0
         Next
 
         ' Only a dot block's iData1 names its pattern; any other block opens with no dots set.
-        If iType(iX, iY) = 12 Then Call main.ex_get(iData1(iX, iY), 0, pat)
+        If iType(iX, iY) = DefDotVisible Then Call main.ex_get(iData1(iX, iY), 0, pat)
 
-        For x = 0 To 15
-            For y = 15 To 0 Step -1
+        For x = 0 To DefDotX - 1
+            For y = DefDotY - 1 To 0 Step -1
                 ' This is the reverse of the encoding in CommandOk_Click.
                 If (pat(x) And (2 ^ y)) <> 0 Then
-                    g.FillEllipse(Brushes.Red, 10 * x + 1, 10 * y + 1, 8, 8)
+                    g.FillEllipse(Brushes.Red, DefDotPixX * x + 1, DefDotPixY * y + 1, 8, 8)
                 Else
-                    g.FillEllipse(Brushes.Gray, 10 * x + 1, 10 * y + 1, 8, 8)
+                    g.FillEllipse(Brushes.Gray, DefDotPixX * x + 1, DefDotPixY * y + 1, 8, 8)
                 End If
             Next
         Next
@@ -132,8 +132,8 @@ Public Class dotvisible
         Next
 
         '///////////////////////////////////////////////////////////////////////////////////////////////////////////
-        If iType(iX, iY) <> 12 Then
-            iSubType = 12
+        If iType(iX, iY) <> DefDotVisible Then
+            iSubType = DefDotVisible
             iSubYes = 0
             iSubNo = 0
             iSubData1 = 0
@@ -184,11 +184,11 @@ Public Class dotvisible
         If e.Button = Windows.Forms.MouseButtons.Left Then
             ' The mouse position is mapped to a 10-pixel cell; e.X = 37 gives 37 \ 10 = 3 and a
             ' circle at 31.
-            g.FillEllipse(Brushes.Red, 10 * (e.X \ 10) + 1, 10 * (e.Y \ 10) + 1, 8, 8)
+            g.FillEllipse(Brushes.Red, DefDotPixX * (e.X \ DefDotPixX) + 1, DefDotPixY * (e.Y \ DefDotPixY) + 1, 8, 8)
 
         End If
         If e.Button = Windows.Forms.MouseButtons.Right Then
-            g.FillEllipse(Brushes.Gray, 10 * (e.X \ 10) + 1, 10 * (e.Y \ 10) + 1, 8, 8)
+            g.FillEllipse(Brushes.Gray, DefDotPixX * (e.X \ DefDotPixX) + 1, DefDotPixY * (e.Y \ DefDotPixY) + 1, 8, 8)
         End If
         g.Dispose()
 
@@ -207,7 +207,7 @@ Public Class dotvisible
         Dim y As Integer 'y
         For x = 0 To 19
             For y = 19 To 0 Step -1
-                g.FillEllipse(Brushes.Gray, 10 * x + 1, 10 * y + 1, 8, 8)
+                g.FillEllipse(Brushes.Gray, DefDotPixX * x + 1, DefDotPixY * y + 1, 8, 8)
             Next
         Next
         g.Dispose()

@@ -64,8 +64,8 @@ Partial Public Class jump
 		
 		' A cell that is not already a jump block (type 4) starts as a fresh jump with zeroed
 		' fields, so label A is preselected.
-		If iType(iX, iY) <> 4 Then
-			iSubType = 4
+		If iType(iX, iY) <> DefJump Then
+			iSubType = DefJump
 			iSubYes = 0
 			iSubNo = 0
 			iSubData1 = 0

@@ -76,9 +76,9 @@ Public Class label
 		
 		' Any cell that is not already a label block (type 3) starts as a fresh label with all
 		' fields zero; the grid itself changes only on OK.
-		If iType(iX, iY) <> 3 Then
+		If iType(iX, iY) <> DefLabel Then
 			
-			iSubType = 3
+			iSubType = DefLabel
 			iSubYes = 0
 			iSubNo = 0
 			iSubData1 = 0

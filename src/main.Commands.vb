@@ -15,17 +15,17 @@ Partial Public Class main
         Dim i_selected As Integer
 
         '範囲の計算
-        iClipX1 = 20
+        iClipX1 = DefX
 		' Start values 20 and -1 lie outside 0..19, so the first selected block sets both bounds.
 		' Example: blocks at (3,2) and (5,4) give X1=3, X2=5, Y1=2, Y2=4 and a 3x3 clip.
 		iClipX2 = -1
-		iClipY1 = 20
+		iClipY1 = DefY
 		iClipY2 = -1
 		i_selected = 0
-		For iy = 0 To 19
-			For ix = 0 To 19
+		For iy = 0 To DefY - 1
+			For ix = 0 To DefX - 1
 				' Selected empty cells do not widen the box.
-				If iType(ix, iy) <> 0 And iSel(ix, iy) = -1 Then
+				If iType(ix, iy) <> DefNone And iSel(ix, iy) = -1 Then
 					i_selected = -1
 					If ix < iClipX1 Then iClipX1 = ix
 					If iClipX2 < ix Then iClipX2 = ix
@@ -85,14 +85,14 @@ Partial Public Class main
         Dim i_selected As Integer
 
         '範囲の計算
-        iClipX1 = 20
+        iClipX1 = DefX
 		iClipX2 = -1
-		iClipY1 = 20
+		iClipY1 = DefY
 		iClipY2 = -1
 		i_selected = 0
-		For iy = 0 To 19
-			For ix = 0 To 19
-				If iType(ix, iy) <> 0 And iSel(ix, iy) = -1 Then
+		For iy = 0 To DefY - 1
+			For ix = 0 To DefX - 1
+				If iType(ix, iy) <> DefNone And iSel(ix, iy) = -1 Then
 					i_selected = -1
 					If ix < iClipX1 Then iClipX1 = ix
 					If iClipX2 < ix Then iClipX2 = ix
@@ -147,12 +147,12 @@ Partial Public Class main
         Dim ix, iy As Integer
         Dim i_selected As Integer
         Dim iAns As Integer
-        Dim i_agai, i_jyou As Integer
+        Dim i_replace, i_overflow As Integer
 
         '貼り付けエリアの数算
         i_selected = 0
-		For iy = 0 To 19
-			For ix = 0 To 19
+		For iy = 0 To DefY - 1
+			For ix = 0 To DefX - 1
 				' Every selection is cleared while counting, even when the count is wrong and the
 				' paste is refused.
 				If iSel(ix, iy) = -1 Then
@@ -171,30 +171,30 @@ Partial Public Class main
         End If
 
         '初期化
-        i_agai = 0
-        i_jyou = 0
+        i_replace = 0
+        i_overflow = 0
 
         '範囲の計算
         For iy = 0 To iClipSizeY - 1
             For ix = 0 To iClipSizeX - 1
-                If 0 <= ix_first + ix And ix_first + ix < 20 And 0 <= iy_first + iy And iy_first + iy < 20 Then
-                    If iType(ix_first + ix, iy_first + iy) <> 0 And iClipType(ix, iy) <> 0 Then
-                        i_agai = -1
+                If 0 <= ix_first + ix And ix_first + ix < DefX And 0 <= iy_first + iy And iy_first + iy < DefY Then
+                    If iType(ix_first + ix, iy_first + iy) <> DefNone And iClipType(ix, iy) <> DefNone Then
+                        i_replace = -1
                     End If
                 Else
-                    i_jyou = -1
+                    i_overflow = -1
                 End If
             Next ix
         Next iy
 
         'クリップはみ出し
         iAns = vbYes
-        If iAns = vbYes And i_jyou = -1 Then
+        If iAns = vbYes And i_overflow = -1 Then
             iAns = MsgBox("ブロックがはみ出ますが貼り付けますか？", MsgBoxStyle.YesNo)
         End If
 
         'クリップ上書き
-        If iAns = vbYes And i_agai = -1 Then
+        If iAns = vbYes And i_replace = -1 Then
             iAns = MsgBox("ブロックを置き換えますか？", MsgBoxStyle.YesNo)
         End If
 
@@ -204,9 +204,9 @@ Partial Public Class main
 
         For iy = 0 To iClipSizeY - 1                                                    '貼り付け
             For ix = 0 To iClipSizeX - 1
-                If iClipType(ix, iy) <> 0 Then
+                If iClipType(ix, iy) <> DefNone Then
                     ' Cells that fall outside the 20x20 grid are dropped without error.
-                    If 0 <= ix_first + ix And ix_first + ix < 20 And 0 <= iy_first + iy And iy_first + iy < 20 Then
+                    If 0 <= ix_first + ix And ix_first + ix < DefX And 0 <= iy_first + iy And iy_first + iy < DefY Then
                         iType(ix_first + ix, iy_first + iy) = iClipType(ix, iy)         'クリップボードからコピー
                         iYes(ix_first + ix, iy_first + iy) = iClipYes(ix, iy)           'クリップボードからコピー
                         iNo(ix_first + ix, iy_first + iy) = iClipNo(ix, iy)             'クリップボードからコピー
@@ -229,17 +229,17 @@ Partial Public Class main
 	Private Sub ButtonDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonDelete.Click
 		Dim ix, iy As Integer
 		Dim i_selected As Integer
-		Dim ix_min As Integer = 20
+		Dim ix_min As Integer = DefX
 		Dim ix_max As Integer = -1
-		Dim iy_min As Integer = 20
+		Dim iy_min As Integer = DefY
 		Dim iy_max As Integer = -1
 		Dim select_size_x, select_size_y As Integer
 
         '範囲の計算
         i_selected = 0
-        For iy = 0 To 19
-            For ix = 0 To 19
-                If iType(ix, iy) <> 0 And iSel(ix, iy) = -1 Then
+        For iy = 0 To DefY - 1
+            For ix = 0 To DefX - 1
+                If iType(ix, iy) <> DefNone And iSel(ix, iy) = -1 Then
                     i_selected = -1
                     If ix < ix_min Then ix_min = ix
                     If ix_max < ix Then ix_max = ix
@@ -306,8 +306,8 @@ Partial Public Class main
         Print(1, "const st_block" & vbTab & "block[DefY][DefX]={" & vbCrLf)                '開始データの変更
         ' The y loop is outer so each printed row matches block[DefY][DefX]; swapping the loops
         ' would transpose the grid in C.
-        For iy = 0 To 19
-            For ix = 0 To 19
+        For iy = 0 To DefY - 1
+            For ix = 0 To DefX - 1
                 ' Only the last two hex digits are kept, so values above 0xFF are truncated (0x1A3
                 ' is written as 0xA3) and -1 becomes 0xFF.
                 Print(1, "0x" & VB.Right("00" & Hex(iType(ix, iy)), 2))                 'ﾌｧｲﾙを書き込みます
@@ -328,12 +328,12 @@ Partial Public Class main
         Print(1, "const st_ex" & vbTab & "ex[DefExSize]={" & vbCrLf)                '開始データの変更
         ' Writes all 100 slots, free ones included, as ID, number and 20 data words with 4 hex
         ' digits each.
-        For ix = 0 To 99
+        For ix = 0 To DefExSize - 1
             Print(1, "0x" & VB.Right("0000" & Hex(iExID(ix)), 4))                 'ﾌｧｲﾙを書き込みます
             Print(1, ",")
             Print(1, "0x" & VB.Right("0000" & Hex(iExNum(ix)), 4))
             Print(1, ",")
-            For iy = 0 To 19
+            For iy = 0 To DefExDataSize - 1
                 Print(1, "0x" & VB.Right("0000" & Hex(iExData(ix, iy)), 4))
                 Print(1, ",")
             Next iy
@@ -443,7 +443,7 @@ Partial Public Class main
 			iRectUpY = -1
 			' In state 2 the held blocks are only in the iMove arrays, so cancelling writes them
 			' back at iMoveX1, iMoveY1; skipping this would lose them.
-			If iMouseState = 2 Then                                 '移動しているときに止めたとき
+			If iMouseState = DefMousePictureDrop Then                                 '移動しているときに止めたとき
 				For i_y = 0 To iMoveSizeY - 1
 					For i_x = 0 To iMoveSizeX - 1
 						If iMoveSel(i_x, i_y) = True Then
@@ -460,7 +460,7 @@ Partial Public Class main
 
 			Picture3.Enabled = False
 			Picture3.Visible = False
-			iMouseState = 0
+			iMouseState = DefMouseNone
 			Refresh()
 		End If
 		Select Case e.KeyData
@@ -539,10 +539,10 @@ Partial Public Class main
 #Region "拡張モジュールのクリア"
 	Public Sub ex_clear()
 		Dim ix, iy As Integer
-		For ix = 0 To 99
+		For ix = 0 To DefExSize - 1
 			iExID(ix) = 0
 			iExNum(ix) = 0
-			For iy = 0 To 19
+			For iy = 0 To DefExDataSize - 1
 				iExData(ix, iy) = 0
 			Next iy
 		Next ix
@@ -559,7 +559,7 @@ Partial Public Class main
 			Do
 				iTmp = CInt(Rnd() * 100) + 1                             '乱数を発生（1-101）
 				i_hit = -1                                                  'ヒットしなかったときは-1
-				For ix = 0 To 99
+				For ix = 0 To DefExSize - 1
 					If iExID(ix) = iTmp Then                                    'ヒットしたとき
 						i_hit = 0                                               'ヒットしたときは０
 					End If
@@ -576,11 +576,11 @@ Partial Public Class main
 
 		' Uses the first slot with ID 0; exdata needs at least 20 elements. Returns -1 on success,
 		' 0 when all 100 slots are taken.
-		For ix = 0 To 99
+		For ix = 0 To DefExSize - 1
 			If iExID(ix) = 0 Then                                   '空いてる場所を見つけたとき
 				iExID(ix) = exid                                    'ＩＤの書き込み
 				iExNum(ix) = exnum
-				For iy = 0 To 19
+				For iy = 0 To DefExDataSize - 1
 					iExData(ix, iy) = exdata(iy)                    'データの書き込み
 				Next iy
 				Return -1
@@ -595,10 +595,10 @@ Partial Public Class main
 	Public Function ex_get(ByVal exid As Integer, ByVal exnum As Integer, ByRef exdata() As Integer) As Integer
 		Dim ix, iy As Integer
 
-		For ix = 0 To 99
+		For ix = 0 To DefExSize - 1
 			' ID 0 never matches, because it marks free slots; the first matching slot wins.
 			If (exid <> 0) And (iExID(ix) = exid) And (iExNum(ix) = exnum) Then  '同じＩＤがあれば
-				For iy = 0 To 19
+				For iy = 0 To DefExDataSize - 1
 					exdata(iy) = iExData(ix, iy)                     'データ取り込み
 				Next iy
 				Return -1
@@ -612,12 +612,12 @@ Partial Public Class main
 	Public Sub ex_erase(ByVal exid As Integer)
 		Dim ix, iy As Integer
 
-		For ix = 0 To 99
+		For ix = 0 To DefExSize - 1
 			' Clears every slot with this ID, whatever its number.
 			If (exid <> 0) And (iExID(ix) = exid) Then              '同じＩＤがあれば
 				iExID(ix) = 0                                       'ＩＤクリア
 				iExNum(ix) = 0
-				For iy = 0 To 19
+				For iy = 0 To DefExDataSize - 1
 					iExData(ix, iy) = 0                             'データクリア
 				Next iy
 			End If

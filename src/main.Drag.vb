@@ -35,14 +35,14 @@ Partial Public Class main
         If iX < 0 Then
             iX = 0
         End If
-        If 19 < iX Then
-            iX = 19
+        If DefX - 1 < iX Then
+            iX = DefX - 1
         End If
         If iY < 0 Then
             iY = 0
         End If
-        If 19 < iY Then
-            iY = 19
+        If DefY - 1 < iY Then
+            iY = DefY - 1
         End If
 
         Debug.Print("Picture1_MouseMove X=" & iX & " Y=" & iY)
@@ -58,7 +58,7 @@ Partial Public Class main
 
 
             '移動中なら削除
-            If iMouseState = 2 Then
+            If iMouseState = DefMousePictureDrop Then
                 For j = 0 To iMoveSizeY - 1
                     For i = 0 To iMoveSizeX - 1
                         If iMoveSel(i, j) = True Then
@@ -75,14 +75,14 @@ Partial Public Class main
 
             Picture3.Enabled = False
             Picture3.Visible = False
-            iMouseState = 0
+            iMouseState = DefMouseNone
 
             Me.Refresh()
             Exit Sub
         End If
 
         Select Case iMouseState
-            Case 0
+            Case DefMouseNone
                 Debug.Print("範囲選択中")
                 ' The box's far corner is only tracked while a start corner is set.
                 If iRectDownX <> -1 And iRectDownY <> -1 Then
@@ -123,22 +123,22 @@ Partial Public Class main
                 End If
 
                 Me.Refresh()
-            Case 1
+            Case DefMousePictureDrag
                 '移動中ブロック消す
-                iMoveX1 = 20
+                iMoveX1 = DefX
                 iMoveX2 = -1
-                iMoveY1 = 20
+                iMoveY1 = DefY
                 iMoveY2 = -1
 
 
                 ' A pressed non-empty block is always part of the lift, even if it was not
                 ' selected before.
-                If iType(iDownX, iDownY) <> 0 Then
+                If iType(iDownX, iDownY) <> DefNone Then
                     iSel(iDownX, iDownY) = True
                 End If
 
-                For j = 0 To 19
-                    For i = 0 To 19
+                For j = 0 To DefY - 1
+                    For i = 0 To DefX - 1
                         If iSel(i, j) = True Then
                             If i < iMoveX1 Then
                                 iMoveX1 = i
@@ -214,8 +214,8 @@ Partial Public Class main
 
 
                         Select Case iMoveType(i, j)
-                            Case 0 'なし
-                            Case 4 '行き止まり
+                            Case DefNone 'なし
+                            Case DefJump '行き止まり
                                 ' Each cell is 80 px; the block body is an octagon from 16 to 80
                                 ' with 8 px cut corners.
                                 p8 = New Point(7) {}
@@ -229,7 +229,7 @@ Partial Public Class main
                                 p8(7) = New Point(16 + xx, 24 + yy)
 
                                 g1.AddPolygon(p8)
-                            Case 1, 2, 3, 6, 7, 9, 10, 12, 13, 14  '角
+                            Case DefStart, DefNop, DefLabel, DefBeep, DefTempVisible, DefTempLog, DefWatchVisible, DefDotVisible, DefTextVisible, DefTimerSleep '角
                                 p8 = New Point(7) {}
                                 p8(0) = New Point(24 + xx, 16 + yy)
                                 p8(1) = New Point(72 + xx, 16 + yy)
@@ -245,19 +245,19 @@ Partial Public Class main
                                 ' A 16×16 tab marks the Yes exit on one side; T blocks also get
                                 ' one for the No exit.
                                 Select Case iMoveYes(i, j)
-                                    Case 0  '右上
-                                        r = New Rectangle(80 + xx, 32 + yy, 16, 16)
-                                    Case 1  '下
-                                        r = New Rectangle(48 + xx, 80 + yy, 16, 16)
-                                    Case 2  '左
-                                        r = New Rectangle(0 + xx, 48 + yy, 16, 16)
-                                    Case 3  '上
-                                        r = New Rectangle(32 + xx, 0 + yy, 16, 16)
+                                    Case DefRight  '右上
+                                        r = New Rectangle(80 + xx, 32 + yy, DefArrowSizeX, DefArrowSizeY)
+                                    Case DefBottom '下
+                                        r = New Rectangle(48 + xx, 80 + yy, DefArrowSizeX, DefArrowSizeY)
+                                    Case DefLeft   '左
+                                        r = New Rectangle(0 + xx, 48 + yy, DefArrowSizeX, DefArrowSizeY)
+                                    Case DefTop    '上
+                                        r = New Rectangle(32 + xx, 0 + yy, DefArrowSizeX, DefArrowSizeY)
                                 End Select
 
                                 g1.AddRectangle(r)
 
-                            Case 5, 8, 11 'T
+                            Case DefSwitchCheck, DefTempCheck, DefWatchCheck 'T
                                 p8 = New Point(7) {}
                                 p8(0) = New Point(24 + xx, 16 + yy)
                                 p8(1) = New Point(72 + xx, 16 + yy)
@@ -271,27 +271,27 @@ Partial Public Class main
                                 g1.AddPolygon(p8)
 
                                 Select Case iMoveYes(i, j)
-                                    Case 0  '右上
-                                        r = New Rectangle(80 + xx, 32 + yy, 16, 16)
-                                    Case 1  '下
-                                        r = New Rectangle(48 + xx, 80 + yy, 16, 16)
-                                    Case 2  '左
-                                        r = New Rectangle(0 + xx, 48 + yy, 16, 16)
-                                    Case 3  '上
-                                        r = New Rectangle(32 + xx, 0 + yy, 16, 16)
+                                    Case DefRight  '右上
+                                        r = New Rectangle(80 + xx, 32 + yy, DefArrowSizeX, DefArrowSizeY)
+                                    Case DefBottom '下
+                                        r = New Rectangle(48 + xx, 80 + yy, DefArrowSizeX, DefArrowSizeY)
+                                    Case DefLeft   '左
+                                        r = New Rectangle(0 + xx, 48 + yy, DefArrowSizeX, DefArrowSizeY)
+                                    Case DefTop    '上
+                                        r = New Rectangle(32 + xx, 0 + yy, DefArrowSizeX, DefArrowSizeY)
                                 End Select
 
                                 g1.AddRectangle(r)
 
                                 Select Case iMoveNo(i, j)
-                                    Case 0  '右上
-                                        r = New Rectangle(80 + xx, 32 + yy, 16, 16)
-                                    Case 1  '下
-                                        r = New Rectangle(48 + xx, 80 + yy, 16, 16)
-                                    Case 2  '左
-                                        r = New Rectangle(0 + xx, 48 + yy, 16, 16)
-                                    Case 3  '上
-                                        r = New Rectangle(32 + xx, 0 + yy, 16, 16)
+                                    Case DefRight  '右上
+                                        r = New Rectangle(80 + xx, 32 + yy, DefArrowSizeX, DefArrowSizeY)
+                                    Case DefBottom '下
+                                        r = New Rectangle(48 + xx, 80 + yy, DefArrowSizeX, DefArrowSizeY)
+                                    Case DefLeft   '左
+                                        r = New Rectangle(0 + xx, 48 + yy, DefArrowSizeX, DefArrowSizeY)
+                                    Case DefTop    '上
+                                        r = New Rectangle(32 + xx, 0 + yy, DefArrowSizeX, DefArrowSizeY)
                                 End Select
 
                                 g1.AddRectangle(r)
@@ -318,9 +318,9 @@ Partial Public Class main
                 Picture3.Enabled = True
                 Picture3.Visible = True
 
-                iMouseState = 2
+                iMouseState = DefMousePictureDrop
                 Me.Refresh()
-            Case 2
+            Case DefMousePictureDrop
                 Me.Picture3.Left = CInt(Me.Picture2.Left + Me.Picture1.Left + e.X - 48 - (80 * (iDownX - iMoveX1)))
                 Me.Picture3.Top = CInt(Me.Picture2.Top + Me.Picture1.Top + e.Y - 48 - (80 * (iDownY - iMoveY1)))
 
@@ -368,8 +368,8 @@ Partial Public Class main
         Dim y1 As Integer
         Dim y2 As Integer
         Dim msg As Integer
-        Dim err1 As Integer
-        Dim err2 As Integer
+        Dim err_replace As Integer
+        Dim err_overflow As Integer
 
 
         If Not e.Button = System.Windows.Forms.MouseButtons.Left Then
@@ -379,7 +379,7 @@ Partial Public Class main
             iRectUpY = -1
 
             '移動中なら削除
-            If iMouseState = 2 Then
+            If iMouseState = DefMousePictureDrop Then
                 For j = 0 To iMoveSizeY - 1
                     For i = 0 To iMoveSizeX - 1
                         If iMoveSel(i, j) = True Then
@@ -396,7 +396,7 @@ Partial Public Class main
 
             Picture3.Enabled = False
             Picture3.Visible = False
-            iMouseState = 0
+            iMouseState = DefMouseNone
 
             Me.Refresh()
             Exit Sub
@@ -408,7 +408,7 @@ Partial Public Class main
         iUpY = iY
         Debug.Print("Picture1_MouseUp X=" & iUpX & " Y=" & iUpY)
         Select Case iMouseState
-            Case 0
+            Case DefMouseNone
                 Debug.Print("範囲選択終了")
 
                 ' Corners are sorted so a box dragged in any direction gives x1<=x2 and y1<=y2.
@@ -428,13 +428,13 @@ Partial Public Class main
                     y2 = iRectDownY
                 End If
 
-                For j = 0 To 19
-                    For i = 0 To 19
+                For j = 0 To DefY - 1
+                    For i = 0 To DefX - 1
                         ' Selects non-empty cells whose block area, 16+80i to 16+80i+64, overlaps
                         ' the box. Cell 2 spans 176..240. With no box drawn all corners are -1, so
                         ' nothing matches.
-                        If x1 < (16 + (80 * i) + 64) And (16 + (80 * i)) < x2 And y1 < (16 + (80 * j) + 64) And (16 + (80 * j)) < y2 Then
-                            If Not iType(i, j) = 0 Then
+                        If x1 < (16 + (80 * i) + DefBlockSizeX) And (16 + (80 * i)) < x2 And y1 < (16 + (80 * j) + DefBlockSizeY) And (16 + (80 * j)) < y2 Then
+                            If Not iType(i, j) = DefNone Then
                                 iSel(i, j) = True
                             End If
                         End If
@@ -444,8 +444,8 @@ Partial Public Class main
                 ' A click without Ctrl that ends on the pressed cell replaces the selection with
                 ' that cell alone.
                 If Not (System.Windows.Forms.Control.ModifierKeys = Keys.Control) And iDownX = iUpX And iDownY = iUpY Then
-                    For j = 0 To 19
-                        For i = 0 To 19
+                    For j = 0 To DefY - 1
+                        For i = 0 To DefX - 1
                             iSel(i, j) = False
                         Next i
                     Next j
@@ -457,56 +457,56 @@ Partial Public Class main
                 iRectUpX = -1
                 iRectUpY = -1
                 Me.Refresh()
-            Case 1
+            Case DefMousePictureDrag
                 ' Ctrl toggles the pressed cell; otherwise it becomes the only selected cell.
                 If System.Windows.Forms.Control.ModifierKeys = Keys.Control Then
                     Debug.Print("複数選択モード")
                     iSel(iDownX, iDownY) = Not iSel(iDownX, iDownY)
                 Else
                     Debug.Print("単独選択モード")
-                    For j = 0 To 19
-                        For i = 0 To 19
+                    For j = 0 To DefY - 1
+                        For i = 0 To DefX - 1
                             iSel(i, j) = False
                         Next i
                     Next j
                     iSel(iDownX, iDownY) = True
                 End If
-                iMouseState = 0
+                iMouseState = DefMouseNone
                 Me.Refresh()
-            Case 2
+            Case DefMousePictureDrop
                 Debug.Print("置き換え")
 
-                err1 = 0
-                err2 = 0
+                err_replace = 0
+                err_overflow = 0
                 For j = 0 To iMoveSizeY - 1
                     For i = 0 To iMoveSizeX - 1
                         ' The target cell is the drop cell plus the lifted box's offset from the
                         ' pressed cell. With iDownX=5, iMoveX1=3 and iUpX=8, column i=0 lands on
                         ' 6. Any box cell off the grid, even an empty one, raises the overflow
                         ' prompt.
-                        If 0 <= iUpX + (iMoveX1 - iDownX) + i And iUpX + (iMoveX1 - iDownX) + i < 20 And 0 <= iUpY + (iMoveY1 - iDownY) + j And iUpY + (iMoveY1 - iDownY) + j < 20 Then
+                        If 0 <= iUpX + (iMoveX1 - iDownX) + i And iUpX + (iMoveX1 - iDownX) + i < DefX And 0 <= iUpY + (iMoveY1 - iDownY) + j And iUpY + (iMoveY1 - iDownY) + j < DefY Then
                             ' Only a non-empty moving block landing on an occupied cell counts as
                             ' a replacement; empty cells in the box never clash.
-                            If Not iType(iUpX + (iMoveX1 - iDownX) + i, iUpY + (iMoveY1 - iDownY) + j) = 0 And Not iMoveType(i, j) = 0 Then
-                                err1 = -1
+                            If Not iType(iUpX + (iMoveX1 - iDownX) + i, iUpY + (iMoveY1 - iDownY) + j) = DefNone And Not iMoveType(i, j) = DefNone Then
+                                err_replace = -1
                             End If
                         Else
-                            err2 = -1
+                            err_overflow = -1
                         End If
                     Next i
                 Next j
 
-                ' 6 and 7 are the Yes and No results of MsgBox. The replacement prompt is shown
-                ' only if the overflow prompt was not answered No.
-                msg = 6
-                If msg = 6 And err2 = -1 Then
-                    msg = CInt(MsgBox("ブロックがはみ出ますが移動しますか？", MsgBoxStyle.YesNo))
+                ' The replacement prompt is shown only if the overflow prompt was not answered
+                ' No.
+                msg = vbYes
+                If msg = vbYes And err_overflow = -1 Then
+                    msg = MsgBox("ブロックがはみ出ますが移動しますか？", MsgBoxStyle.YesNo)
                 End If
-                If msg = 6 And err1 = -1 Then
-                    msg = CInt(MsgBox("ブロックを置き換えますか？", MsgBoxStyle.YesNo))
+                If msg = vbYes And err_replace = -1 Then
+                    msg = MsgBox("ブロックを置き換えますか？", MsgBoxStyle.YesNo)
                 End If
                 ' On No the lifted copies go back to their original box and nothing is placed.
-                If msg = 7 Then
+                If msg = vbNo Then
                     For j = 0 To iMoveSizeY - 1
                         For i = 0 To iMoveSizeX - 1
                             If iMoveSel(i, j) = True Then
@@ -521,7 +521,7 @@ Partial Public Class main
                     Next j
                     Picture3.Enabled = False
                     Picture3.Visible = False
-                    iMouseState = 0
+                    iMouseState = DefMouseNone
                     Me.Refresh()
                     ' Leaving the Select here skips the placement below.
                     Exit Select
@@ -533,8 +533,8 @@ Partial Public Class main
                 ' and their source cells were already cleared when lifted.
                 For j = 0 To iMoveSizeY - 1
                     For i = 0 To iMoveSizeX - 1
-                        If Not iMoveType(i, j) = 0 Then
-                            If 0 <= iUpX + (iMoveX1 - iDownX) + i And iUpX + (iMoveX1 - iDownX) + i < 20 And 0 <= iUpY + (iMoveY1 - iDownY) + j And iUpY + (iMoveY1 - iDownY) + j < 20 Then
+                        If Not iMoveType(i, j) = DefNone Then
+                            If 0 <= iUpX + (iMoveX1 - iDownX) + i And iUpX + (iMoveX1 - iDownX) + i < DefX And 0 <= iUpY + (iMoveY1 - iDownY) + j And iUpY + (iMoveY1 - iDownY) + j < DefY Then
                                 iType(iUpX + (iMoveX1 - iDownX) + i, iUpY + (iMoveY1 - iDownY) + j) = iMoveType(i, j)
                                 iYes(iUpX + (iMoveX1 - iDownX) + i, iUpY + (iMoveY1 - iDownY) + j) = iMoveYes(i, j)
                                 iNo(iUpX + (iMoveX1 - iDownX) + i, iUpY + (iMoveY1 - iDownY) + j) = iMoveNo(i, j)
@@ -552,7 +552,7 @@ Partial Public Class main
                 Picture3.Enabled = False
                 Picture3.Visible = False
 
-                iMouseState = 0
+                iMouseState = DefMouseNone
                 Me.Refresh()
         End Select
     End Sub

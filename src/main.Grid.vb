@@ -106,8 +106,8 @@ Partial Public Class main
 
         'ドロップしたマス（Picture1_MouseMove と同じ計算）
         p = Picture1.PointToClient(p)
-        iX = Math.Min(Math.Max(CInt(Int((p.X - 8) / 80)), 0), 19)
-        iY = Math.Min(Math.Max(CInt(Int((p.Y - 8) / 80)), 0), 19)
+        iX = Math.Min(Math.Max(CInt(Int((p.X - 8) / 80)), 0), DefX - 1)
+        iY = Math.Min(Math.Max(CInt(Int((p.Y - 8) / 80)), 0), DefY - 1)
         block_dialog(iIconType)
         iEditState = 1
         Refresh()
@@ -117,8 +117,8 @@ Partial Public Class main
         Dim x, y As Integer
         Dim i_selected As Integer = 0
 
-        For y = 0 To 19
-            For x = 0 To 19
+        For y = 0 To DefY - 1
+            For x = 0 To DefX - 1
                 If iSel(x, y) <> 0 Then
                     i_selected = i_selected + 1
                     iX = x
@@ -188,7 +188,7 @@ Partial Public Class main
     End Sub
 
     Private Sub Picture1_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Picture1.Paint
-        grid_draw(e.Graphics, 0, 0, 19, 19)
+        grid_draw(e.Graphics, 0, 0, DefX - 1, DefY - 1)
 
         '範囲選択の四角
         If iRectDownX <> -1 And iRectUpX <> -1 Then
@@ -303,8 +303,8 @@ Partial Public Class main
 
         '開始ブロックはちょうど１つ
         n = 0
-        For y = 0 To 19
-            For x = 0 To 19
+        For y = 0 To DefY - 1
+            For x = 0 To DefX - 1
                 If iType(x, y) = DefStart Then
                     n = n + 1
                     If n = 2 Then
@@ -319,14 +319,14 @@ Partial Public Class main
             Return 0
         End If
 
-        For y = 0 To 19
-            For x = 0 To 19
+        For y = 0 To DefY - 1
+            For x = 0 To DefX - 1
                 Select Case iType(x, y)
                     Case DefNone
                     Case DefJump                    'ジャンプ先のラベル
                         found = False
-                        For j = 0 To 19
-                            For i = 0 To 19
+                        For j = 0 To DefY - 1
+                            For i = 0 To DefX - 1
                                 If iType(i, j) = DefLabel And iData1(i, j) = iData1(x, y) Then
                                     found = True
                                 End If
@@ -360,7 +360,7 @@ Partial Public Class main
             Case DefTop
                 y = y - 1
         End Select
-        Return 0 <= x And x < 20 And 0 <= y And y < 20 AndAlso iType(x, y) <> DefNone
+        Return 0 <= x And x < DefX And 0 <= y And y < DefY AndAlso iType(x, y) <> DefNone
     End Function
 #End Region
 

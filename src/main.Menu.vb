@@ -79,8 +79,8 @@ Partial Public Class main
 
     Private Sub grid_clear()
         Dim ix, iy As Integer
-        For iy = 0 To 19
-            For ix = 0 To 19
+        For iy = 0 To DefY - 1
+            For ix = 0 To DefX - 1
                 iType(ix, iy) = 0
                 iYes(ix, iy) = 0
                 iNo(ix, iy) = 0
@@ -101,15 +101,15 @@ Partial Public Class main
         Catch
             Return 0
         End Try
-        For iy = 0 To 19
-            For ix = 0 To 19
+        For iy = 0 To DefY - 1
+            For ix = 0 To DefX - 1
                 WriteLine(1, iType(ix, iy), iYes(ix, iy), iNo(ix, iy), iData1(ix, iy), iData2(ix, iy))
             Next ix
         Next iy
-        For ix = 0 To 99
+        For ix = 0 To DefExSize - 1
             line(0) = iExID(ix)
             line(1) = iExNum(ix)
-            For iy = 0 To 19
+            For iy = 0 To DefExDataSize - 1
                 line(2 + iy) = iExData(ix, iy)
             Next iy
             WriteLine(1, line)
@@ -128,8 +128,8 @@ Partial Public Class main
             Exit Sub
         End Try
         Try
-            For iy = 0 To 19
-                For ix = 0 To 19
+            For iy = 0 To DefY - 1
+                For ix = 0 To DefX - 1
                     Input(1, iType(ix, iy))
                     Input(1, iYes(ix, iy))
                     Input(1, iNo(ix, iy))
@@ -137,10 +137,10 @@ Partial Public Class main
                     Input(1, iData2(ix, iy))
                 Next ix
             Next iy
-            For ix = 0 To 99
+            For ix = 0 To DefExSize - 1
                 Input(1, iExID(ix))
                 Input(1, iExNum(ix))
-                For iy = 0 To 19
+                For iy = 0 To DefExDataSize - 1
                     Input(1, iExData(ix, iy))
                 Next iy
             Next ix
@@ -163,16 +163,16 @@ Partial Public Class main
     Private Sub PrintDocument1_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
         Dim cols As Integer = Math.Max((e.MarginBounds.Width - 16) \ 80, 1)
         Dim rows As Integer = Math.Max((e.MarginBounds.Height - 16) \ 80, 1)
-        Dim across As Integer = (20 + cols - 1) \ cols
+        Dim across As Integer = (DefX + cols - 1) \ cols
         Dim x1 As Integer = (currentPage Mod across) * cols
         Dim y1 As Integer = (currentPage \ across) * rows
 
         e.Graphics.TranslateTransform(e.MarginBounds.Left - 80 * x1, e.MarginBounds.Top - 80 * y1)
-        grid_draw(e.Graphics, x1, y1, Math.Min(x1 + cols, 20) - 1, Math.Min(y1 + rows, 20) - 1)
+        grid_draw(e.Graphics, x1, y1, Math.Min(x1 + cols, DefX) - 1, Math.Min(y1 + rows, DefY) - 1)
         e.Graphics.ResetTransform()     'Mono は次のページにも同じ Graphics を使う
 
         currentPage = currentPage + 1
-        e.HasMorePages = currentPage < across * ((20 + rows - 1) \ rows)
+        e.HasMorePages = currentPage < across * ((DefY + rows - 1) \ rows)
         If Not e.HasMorePages Then
             currentPage = 0
         End If

@@ -26,34 +26,34 @@ Partial Public Class main
     '***************************************************************
     Private Sub block_dialog(ByVal type As Integer)
         Select Case (type)
-            Case 0      'なし
-            Case 1      '開始
+            Case DefNone         'なし
+            Case DefStart        '開始
                 start.ShowDialog()
-            Case 2      '何もしない
+            Case DefNop          '何もしない
                 nop.ShowDialog()
-            Case 3      'ラベル
+            Case DefLabel        'ラベル
                 label.ShowDialog()
-            Case 4      'ジャンプ
+            Case DefJump         'ジャンプ
                 jump.ShowDialog()
-            Case 5      'スイッチの値で分岐
+            Case DefSwitchCheck  'スイッチの値で分岐
                 switchcheck.ShowDialog()
-            Case 6      'ビープ
+            Case DefBeep         'ビープ
                 beep.ShowDialog()
-            Case 7      '一時変数セット
+            Case DefTempVisible  '一時変数セット
                 tempvisible.ShowDialog()
-            Case 8      '一時変数チェック
+            Case DefTempCheck    '一時変数チェック
                 tempcheck.ShowDialog()
-            Case 9      '一時変数を出力
+            Case DefTempLog      '一時変数を出力
                 templog.ShowDialog()
-            Case 10     'ウオッチ変数セット
+            Case DefWatchVisible 'ウオッチ変数セット
                 watchvisible.ShowDialog()
-            Case 11     'ウオッチ変数チェック
+            Case DefWatchCheck   'ウオッチ変数チェック
                 watchcheck.ShowDialog()
-            Case 12     'ドット表示
+            Case DefDotVisible   'ドット表示
                 dotvisible.ShowDialog()
-            Case 13     '文字表示
+            Case DefTextVisible  '文字表示
                 textvisible.ShowDialog()
-            Case 14     '数秒待つ
+            Case DefTimerSleep   '数秒待つ
                 timersleep.ShowDialog()
         End Select
     End Sub
@@ -77,7 +77,7 @@ Partial Public Class main
             ' iMoveY1. Writing it back restores every field of each lifted cell (iMoveSel), including
             ' its selection mark; unselected cells in the region stayed on the grid. The region must
             ' lie inside the grid arrays.
-            If iMouseState = 2 Then
+            If iMouseState = DefMousePictureDrop Then
                 For y = 0 To iMoveSizeY - 1
                     For x = 0 To iMoveSizeX - 1
                         If iMoveSel(x, y) = True Then
@@ -95,7 +95,7 @@ Partial Public Class main
             ' move was in progress.
             Picture3.Enabled = False
             Picture3.Visible = False
-            iMouseState = 0
+            iMouseState = DefMouseNone
 
             Call Me.Refresh()
             Exit Sub
@@ -111,23 +111,23 @@ Partial Public Class main
         ' Only the idle state reacts to a left press. In any other state, only iDownX and iDownY
         ' are updated.
         Select Case iMouseState
-            Case 0      '何もしてない時
+            Case DefMouseNone '何もしてない時
                 ' Cells sit on an 80-pixel pitch with a 16-pixel margin, and each block occupies
                 ' 64 pixels. For example, column 2 spans x 176 to 240, exclusive. A press in the
                 ' gap between blocks counts as outside and starts a range selection.
-                If 16 + 80 * iDownX < e.X And e.X < 16 + 80 * iDownX + 64 And 16 + 80 * iDownY < e.Y And e.Y < 16 + 80 * iDownY + 64 Then
+                If 16 + 80 * iDownX < e.X And e.X < 16 + 80 * iDownX + DefBlockSizeX And 16 + 80 * iDownY < e.Y And e.Y < 16 + 80 * iDownY + DefBlockSizeY Then
 
                     ' Picture1 のマス目内をマウスダウンした
                     Debug.Print("ブロックのマス目内をマウスダウンした")
 
-                    If iType(iDownX, iDownY) <> 0 Then
+                    If iType(iDownX, iDownY) <> DefNone Then
                         Debug.Print("マウスダウンした所にブロックがある")
 
                         If iSel(iDownX, iDownY) = True Then
                             Debug.Print("前回選択したブロックをマウスダウンした")
 
                             '前回選択したブロックをマウスダウンした
-                            iMouseState = 1
+                            iMouseState = DefMousePictureDrag
 
                         Else
                             Debug.Print("新規にブロックをマウスダウンした")
@@ -139,16 +139,16 @@ Partial Public Class main
                                 Debug.Print("複数選択モード")
 
                                 '新規にブロックをマウスダウンした
-                                For y = 0 To 20 - 1
+                                For y = 0 To DefY - 1
                                     ' In multi-select mode only stale marks on empty cells are
                                     ' cleared. Blocks that are already selected stay selected.
-                                    For x = 0 To 20 - 1
-                                        If iType(x, y) = 0 And iSel(x, y) = True Then
+                                    For x = 0 To DefX - 1
+                                        If iType(x, y) = DefNone And iSel(x, y) = True Then
                                             iSel(x, y) = False
                                         End If
                                     Next x
                                 Next y
-                                iMouseState = 1
+                                iMouseState = DefMousePictureDrag
 
                             Else
                                 'コントロールキーを押していない(単独選択モード)
@@ -156,13 +156,13 @@ Partial Public Class main
 
                                 ' The grid is a fixed 20 by 20, so the selection arrays must be at
                                 ' least that size.
-                                For y = 0 To 20 - 1
-                                    For x = 0 To 20 - 1
+                                For y = 0 To DefY - 1
+                                    For x = 0 To DefX - 1
                                         iSel(x, y) = False
                                     Next x
                                 Next y
                                 iSel(iDownX, iDownY) = True
-                                iMouseState = 1
+                                iMouseState = DefMousePictureDrag
                             End If
 
                         End If
@@ -185,8 +185,8 @@ Partial Public Class main
                             '１つのみの範囲選択とする
                             Debug.Print("単独範囲選択モード")
 
-                            For y = 0 To 20 - 1
-                                For x = 0 To 20 - 1
+                            For y = 0 To DefY - 1
+                                For x = 0 To DefX - 1
                                     iSel(x, y) = False
                                 Next x
                             Next y
@@ -214,8 +214,8 @@ Partial Public Class main
                         '１つのみの範囲選択とする
                         Debug.Print("単独範囲選択モード")
 
-                        For y = 0 To 20 - 1
-                            For x = 0 To 20 - 1
+                        For y = 0 To DefY - 1
+                            For x = 0 To DefX - 1
                                 iSel(x, y) = False
                             Next x
                         Next y

@@ -91,12 +91,12 @@ Partial Public Class main
     ''' <summary>
     ''' VB bounds are inclusive, so each grid array holds 0 to 20 in both axes, 21 x 21 = 441 cells.
     ''' </summary>
-    Dim iMoveType(20, 20) As Integer
-    Dim iMoveYes(20, 20) As Integer
-    Dim iMoveNo(20, 20) As Integer
-    Dim iMoveData1(20, 20) As Integer
-    Dim iMoveData2(20, 20) As Integer
-    Dim iMoveSel(20, 20) As Boolean
+    Dim iMoveType(DefX, DefY) As Integer
+    Dim iMoveYes(DefX, DefY) As Integer
+    Dim iMoveNo(DefX, DefY) As Integer
+    Dim iMoveData1(DefX, DefY) As Integer
+    Dim iMoveData2(DefX, DefY) As Integer
+    Dim iMoveSel(DefX, DefY) As Boolean
     Dim iMoveSizeX As Integer
     Dim iMoveSizeY As Integer
     Dim iMoveX1 As Integer
@@ -105,15 +105,15 @@ Partial Public Class main
     Dim iMoveY2 As Integer
 
     'クリップボード用配列変数
-    Dim iClipType(20, 20) As Integer
+    Dim iClipType(DefX, DefY) As Integer
     ''' <summary>
     ''' The clipboard arrays use the same 0 to 20 bounds as the move arrays.
     ''' </summary>
-    Dim iClipYes(20, 20) As Integer
-    Dim iClipNo(20, 20) As Integer
-    Dim iClipData1(20, 20) As Integer
-    Dim iClipData2(20, 20) As Integer
-    Dim iClipSel(20, 20) As Boolean
+    Dim iClipYes(DefX, DefY) As Integer
+    Dim iClipNo(DefX, DefY) As Integer
+    Dim iClipData1(DefX, DefY) As Integer
+    Dim iClipData2(DefX, DefY) As Integer
+    Dim iClipSel(DefX, DefY) As Boolean
     Dim iClipSizeX As Integer
     Dim iClipSizeY As Integer
     Dim iClipX1 As Integer

@@ -40,8 +40,8 @@ Partial Public Class nop
 			VB6.SetItemData(ComboYes, i, i)
 		Next 
 		' Any other block type is replaced: the cell starts as type 2 with every value 0.
-		If iType(iX, iY) <> 2 Then
-            iSubType = 2
+		If iType(iX, iY) <> DefNop Then
+            iSubType = DefNop
             iSubYes = 0
             iSubNo = 0
             iSubData1 = 0

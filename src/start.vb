@@ -73,14 +73,14 @@ Public Class start
 		Next i
 		' Only a cell already of type 1 keeps its values; any other cell starts as type 1 heading
 		' right, so OK overwrites it.
-		If iType(iX, iY) = 1 Then
+		If iType(iX, iY) = DefStart Then
 			iSubType = iType(iX, iY)
 			iSubYes = iYes(iX, iY)
 			iSubNo = iNo(iX, iY)
 			iSubData1 = iData1(iX, iY)
 			iSubData2 = iData2(iX, iY)
 		Else
-			iSubType = 1
+			iSubType = DefStart
 			iSubYes = 0
 			iSubNo = 0
 			iSubData1 = 0

@@ -148,8 +148,8 @@ Public Class switchcheck
 		Next 
 		' A cell of any other type starts as a new type 5 block with directions 0 and 1 and no
 		' bits set.
-		If iType(iX, iY) <> 5 Then 
-			iSubType = 5
+		If iType(iX, iY) <> DefSwitchCheck Then 
+			iSubType = DefSwitchCheck
 			iSubYes = 0
 			iSubNo = 1
 			iSubData1 = 0

@@ -106,10 +106,10 @@ Public Class tempcheck
 		Next i
 		
 		'初期値セット
-		If iType(iX, iY) <> 8 Then 'ブロックが温度でない
+		If iType(iX, iY) <> DefTempCheck Then 'ブロックが温度でない
 			' The defaults give different directions (item 0 on match, item 1 on mismatch), so the
 			' pair rule holds from the start.
-			iSubType = 8
+			iSubType = DefTempCheck
 			iSubYes = 0
 			iSubNo = 1
 			iSubData1 = 0

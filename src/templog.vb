@@ -69,8 +69,8 @@ Public Class templog
         Next
         ' Only a cell that already holds type 9 keeps its values; any other cell starts as a fresh
         ' type 9 block with all fields zero.
-        If iType(iX, iY) <> 9 Then
-            iSubType = 9
+        If iType(iX, iY) <> DefTempLog Then
+            iSubType = DefTempLog
             iSubYes = 0
             iSubNo = 0
             iSubData1 = 0

@@ -54,8 +54,8 @@ Public Class tempvisible
         Next
 
         ' A cell not already of type 7 starts as a blank type-7 block, so OK always stores type 7.
-        If iType(iX, iY) <> 7 Then
-            iSubType = 7
+        If iType(iX, iY) <> DefTempVisible Then
+            iSubType = DefTempVisible
             iSubYes = 0
             iSubNo = 0
             iSubData1 = 0

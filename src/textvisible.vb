@@ -39,14 +39,14 @@ Public Class textvisible
     End Sub
 
     Private Sub CommandOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CommandOk.Click
-        Dim iFont(20) As Integer
+        Dim iFont(DefExDataSize) As Integer
         Dim s As Font
         Dim c As Graphics = Graphics.FromImage(_bmp)
         Dim g As StringFormat
         Dim n, k, i As Integer
 
         '初期化
-        For n = 0 To 19
+        For n = 0 To DefExDataSize - 1
             iFont(n) = 0
         Next n
         '消去
@@ -125,7 +125,7 @@ Public Class textvisible
     End Sub
 
     Private Sub textvisible_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim iFont(20) As Integer
+        Dim iFont(DefExDataSize) As Integer
         Dim c As Graphics = Graphics.FromImage(_bmp)
         Dim i, n As Integer
 
@@ -139,15 +139,15 @@ Public Class textvisible
         n = 0
         TextBox1.Text = ""
         Do
-            For i = 0 To 19
+            For i = 0 To DefExDataSize - 1
                 iFont(i) = 0
             Next i
             ' Reads stop at a zero character code or after 100 entries. Only a text block's iData1
             ' names its text; any other block opens with an empty box.
-            If iType(iX, iY) = 13 Then Call main.ex_get(iData1(iX, iY), n, iFont)
+            If iType(iX, iY) = DefTextVisible Then Call main.ex_get(iData1(iX, iY), n, iFont)
             n = n + 1
             TextBox1.Text = TextBox1.Text & ChrW(iFont(16))
-        Loop While ((iFont(16) <> 0) And ((n < 100)))
+        Loop While ((iFont(16) <> 0) And ((n < DefExSize)))
 
         For i = 0 To 2
             ' Item data equals the list position, so stored values map straight to indexes.
@@ -164,9 +164,9 @@ Public Class textvisible
         Next i
 
         ' Any other block type starts from zeroed parameters.
-        If iType(iX, iY) <> 13 Then
+        If iType(iX, iY) <> DefTextVisible Then
             'パラメータを代入(ブロック種類、次のブロック、エラー時のブロック、パラメータ1、パラメータ2)
-            iSubType = 13
+            iSubType = DefTextVisible
             iSubYes = 0
             iSubNo = 0
             iSubData1 = 0

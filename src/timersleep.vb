@@ -49,8 +49,8 @@ Public Class timersleep
             VB6.SetItemData(ComboYes, i, i)
         Next i
         ' A cell holding any other block type starts as a new wait block with every value zero.
-        If iType(iX, iY) <> 14 Then
-            iSubType = 14
+        If iType(iX, iY) <> DefTimerSleep Then
+            iSubType = DefTimerSleep
             iSubYes = 0
             iSubNo = 0
             iSubData1 = 0

@@ -149,8 +149,8 @@ Public Class watchcheck
 
         ' A cell holding any other block type becomes type 11, next right on yes and down on no,
         ' compare 0 at 0:00.
-        If iType(iX, iY) <> 11 Then
-            iSubType = 11
+        If iType(iX, iY) <> DefWatchCheck Then
+            iSubType = DefWatchCheck
             iSubYes = 0
             iSubNo = 1
             iSubData1 = 0

@@ -61,8 +61,8 @@ Public Class watchvisible
 
         ' Any cell not of type 10 starts as a fresh type 10 block with zeroed settings, so OK
         ' turns it into one.
-        If iType(iX, iY) <> 10 Then
-            iSubType = 10
+        If iType(iX, iY) <> DefWatchVisible Then
+            iSubType = DefWatchVisible
             iSubYes = 0
             iSubNo = 0
             iSubData1 = 0
