@@ -48,7 +48,7 @@ Public Class beep
     'フォームにＦｏｃｕｓが移った時
     Private Sub beep_Activated(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Activated
 
-        Me.Text = "X=" & CStr(iX) & " " & "Y=" & CStr(iY)
+        Me.Text = "X=" & iX & " Y=" & iY
 
         ' These bounds must match the item counts, 38 notes and 4 directions. Adding items means
         ' changing the loops here and in Load.

@@ -44,8 +44,6 @@ Public Class dotvisible
                     ' Column x becomes one word with row y as bit y; dots in rows 0 and 3 give 1 +
                     ' 8 = 9.
                     pat(x) = pat(x) + (2 ^ y)
-                Else
-                    pat(x) = pat(x) + 0
                 End If
             Next
         Next
@@ -72,7 +70,7 @@ Public Class dotvisible
     End Sub
 
     Private Sub dotvisible_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
-        Me.Text = "X=" + CStr(iX) + " Y=" + CStr(iY)
+        Me.Text = "X=" & iX & " Y=" & iY
         Dim i As Integer
 
         For i = 0 To 3

@@ -39,7 +39,7 @@ Partial Public Class jump
 	
 	Private Sub jump_Activated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Activated
 		
-		Me.Text = "X=" & CStr(iX) & " Y=" & CStr(iY)
+		Me.Text = "X=" & iX & " Y=" & iY
 		
 		Dim n As Integer
 		' Selecting the stored label raises SelectedIndexChanged, which stores the same value
@@ -50,7 +50,6 @@ Partial Public Class jump
 			End If
 		Next 
 		
-		'Reaadyy
 		Picture1.Invalidate()
 		
 	End Sub

@@ -45,7 +45,7 @@ Public Class label
 	
 	Private Sub label_Activated(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Activated
 		
-        Me.Text = "X=" & CStr(iX) & " Y=" & CStr(iY)
+        Me.Text = "X=" & iX & " Y=" & iY
 		
 		Dim I As Integer
 		' A stored value outside 0 to 15 matches no entry and leaves the list unselected.

@@ -62,7 +62,6 @@ Partial Public Class main
                     iData1(iClipX1 + ix, iClipY1 + iy) = 0
                     iData2(iClipX1 + ix, iClipY1 + iy) = 0
                     iSel(iClipX1 + ix, iClipY1 + iy) = 0
-                    iSel(iClipX1 + ix, iClipY1 + iy) = 0
                 Else
                     iClipType(ix, iy) = 0                                           'クリップボードは初期化
                     iClipYes(ix, iy) = 0
@@ -266,7 +265,6 @@ Partial Public Class main
                     iData1(ix_min + ix, iy_min + iy) = 0
                     iData2(ix_min + ix, iy_min + iy) = 0
                     iSel(ix_min + ix, iy_min + iy) = 0
-                    iSel(ix_min + ix, iy_min + iy) = 0
                 End If
             Next ix
         Next iy
@@ -370,7 +368,7 @@ Partial Public Class main
 
     Public Shared Function GetShortPath(ByVal path As String) As String
         Dim result As New System.Text.StringBuilder(1023)                      'GetShortPathNameの結果を受け取るStringBuilder
-        Dim res As Integer = GetShortPathName(path, result, result.Capacity)  '短いパスを取得する
+        GetShortPathName(path, result, result.Capacity)                         '短いパスを取得する
         Return result.ToString()                                                'StringBuilderから文字列を取り出し、戻り値とする
     End Function
 
@@ -386,10 +384,9 @@ Partial Public Class main
 		sXTAL_OUTER = "1"
 		sCOM_AUTO = "1"
 
-		Dim dInfo As System.IO.DirectoryInfo
 		Try
 			Debug.Print("Path=" & GetSettingPath())
-			dInfo = System.IO.Directory.CreateDirectory(GetSettingPath())
+			System.IO.Directory.CreateDirectory(GetSettingPath())
 		Catch
 			Debug.Print("フォルダを作れませんでした Path=" & GetSettingPath())
 		End Try
@@ -436,7 +433,7 @@ Partial Public Class main
 		Debug.Print("main_KeyDown")
 		Dim i_x, i_y As Integer
 		'移動中を止める処理
-		If e.KeyData <> Keys.Space And CType(System.Windows.Forms.Control.ModifierKeys, System.Windows.Forms.Keys) <> System.Windows.Forms.Keys.Control Or iMouseState = DefMouseIconDrag Or iMouseState = DefMouseIconDrop Then
+		If e.KeyData <> Keys.Space And System.Windows.Forms.Control.ModifierKeys <> System.Windows.Forms.Keys.Control Or iMouseState = DefMouseIconDrag Or iMouseState = DefMouseIconDrop Then
 			iRectDownX = -1                                         '四角の座標（左上）
 			iRectDownY = -1
 			iRectUpX = -1                                           '四角の座標（右下）
@@ -508,19 +505,17 @@ Partial Public Class main
 #Region "auto Com設定"
 	Private Function com_auto() As Integer
 		Dim ret As Integer
-		Dim str As String
 
 		Try
 			com_auto = 0
-			str = "USB Serial Port"
 
 			' Returns -1 when a port named "USB Serial Port" is found, otherwise 0; an exception
 			' counts as not found.
-			ret = searchComName(str)
+			ret = searchComName("USB Serial Port")
 			If ret <> -1 Then
 				' The found port replaces sComport only when auto selection is "1".
 				If sCOM_AUTO = "1" Then
-					sComport = "COM" & CStr(Integer.Parse(CStr(ret)))
+					sComport = "COM" & ret
                 End If
                 com_auto = -1
 			End If
@@ -529,9 +524,7 @@ Partial Public Class main
 
 		If com_auto = 0 Then
 			MsgBox("USBケーブルが接続されていません。")
-			Exit Function
 		End If
-		Exit Function
 
 	End Function
 #End Region

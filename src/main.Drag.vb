@@ -312,8 +312,8 @@ Partial Public Class main
                 ' iMoveX1=3, the preview starts 160 px left of where the pressed cell alone would
                 ' put it. Picture1's and Picture2's offsets are added because the preview is
                 ' positioned outside Picture1.
-                Me.Picture3.Left = CInt(Me.Picture2.Left + Me.Picture1.Left + e.X - 48 - (80 * (iDownX - iMoveX1)))
-                Me.Picture3.Top = CInt(Me.Picture2.Top + Me.Picture1.Top + e.Y - 48 - (80 * (iDownY - iMoveY1)))
+                Me.Picture3.Left = Me.Picture2.Left + Me.Picture1.Left + e.X - 48 - (80 * (iDownX - iMoveX1))
+                Me.Picture3.Top = Me.Picture2.Top + Me.Picture1.Top + e.Y - 48 - (80 * (iDownY - iMoveY1))
 
                 Picture3.Enabled = True
                 Picture3.Visible = True
@@ -321,8 +321,8 @@ Partial Public Class main
                 iMouseState = DefMousePictureDrop
                 Me.Refresh()
             Case DefMousePictureDrop
-                Me.Picture3.Left = CInt(Me.Picture2.Left + Me.Picture1.Left + e.X - 48 - (80 * (iDownX - iMoveX1)))
-                Me.Picture3.Top = CInt(Me.Picture2.Top + Me.Picture1.Top + e.Y - 48 - (80 * (iDownY - iMoveY1)))
+                Me.Picture3.Left = Me.Picture2.Left + Me.Picture1.Left + e.X - 48 - (80 * (iDownX - iMoveX1))
+                Me.Picture3.Top = Me.Picture2.Top + Me.Picture1.Top + e.Y - 48 - (80 * (iDownY - iMoveY1))
 
                 If e.X + Me.Picture1.Left < Me.Picture2.Left Then
                     If Not Me.HScroll1.Minimum > Me.HScroll1.Value - 20 Then
@@ -560,8 +560,6 @@ Partial Public Class main
 
     Private Sub main_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
         Me.Refresh()
-
-        Exit Sub
     End Sub
 
 End Class

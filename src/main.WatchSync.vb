@@ -87,7 +87,6 @@ Partial Public Class main
         Dim rx(0) As Byte
         Dim time(6) As String
         Dim tx(0) As Byte
-        Dim rx_str As New System.Text.ASCIIEncoding()
         Dim com_str As Encoding = Encoding.GetEncoding(1252)
 
         ' Sends "t" and then six digits HHMMSS, all from one reading of the clock. For example,

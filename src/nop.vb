@@ -26,7 +26,7 @@ Partial Public Class nop
 	End Sub
 	Private Sub nop_Activated(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Me.Activated
 		Dim i As Integer
-		Me.Text = "X=" & CStr(iX) & " Y=" & CStr(iY)
+		Me.Text = "X=" & iX & " Y=" & iY
 		For i = 0 To 3
 			' With no matching item data, the selection stays as it was.
 			If VB6.GetItemData(ComboYes, i) = iSubYes Then ComboYes.SelectedIndex = i
@@ -55,8 +55,7 @@ Partial Public Class nop
         End If
 	End Sub
 	Private Sub Picture1_Paint(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.PaintEventArgs) Handles Picture1.Paint
-		Dim Graphics As System.Drawing.Graphics = eventArgs.Graphics
 		' The preview draws the working values, not the stored cell.
-		main.block_change((Graphics), 0, 0, iSubType, iSubYes, iSubNo, iSubData1, iSubData2, False)
+		main.block_change(eventArgs.Graphics, 0, 0, iSubType, iSubYes, iSubNo, iSubData1, iSubData2, False)
 	End Sub
 End Class

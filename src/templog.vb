@@ -1,8 +1,7 @@
 Imports Microsoft.VisualBasic.Compatibility
 
 Public Class templog
-    ''
-    ' *  A Form class for editing a single block.
+    ' A Form class for editing a single block.
     Dim iSubType As Integer ' Temporary save
     Dim iSubYes As Integer
     Dim iSubNo As Integer
@@ -44,10 +43,7 @@ Public Class templog
     ''' </summary>
     Private Sub templog_Activated(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Activated
 
-        Dim sCord As String
-
-        sCord = "X=" & iX & " Y=" & iY
-        Me.Text = sCord
+        Me.Text = "X=" & iX & " Y=" & iY
 
         ' Set parameters to edit.
         HScroll1.Value = iSubData1
@@ -86,10 +82,7 @@ Public Class templog
     End Sub
 
     Private Sub Picture1_Paint(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.PaintEventArgs) Handles Picture1.Paint
-        With eventArgs
-            ''
-            ' *  Paint block images.
-            main.block_change(.Graphics, 0, 0, iSubType, iSubYes, iSubNo, iSubData1, iSubData2, False)
-        End With
+        ' Paint block images.
+        main.block_change(eventArgs.Graphics, 0, 0, iSubType, iSubYes, iSubNo, iSubData1, iSubData2, False)
     End Sub
 End Class

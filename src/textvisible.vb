@@ -17,19 +17,19 @@ Public Class textvisible
         scrolltype = VB6.GetItemData(ComboScrollType, ComboScrollType.SelectedIndex)
         ' Packs the mode into one value: scroll type in bits 6-7, direction in bits 4-5, speed in
         ' bits 0-3. For example, type 2, direction 1 and speed 3 give 2*64 + 1*16 + 3 = 147.
-        iSubData2 = CInt(scrolltype * 64L + direction * 16L + speed * 1L)
+        iSubData2 = scrolltype * 64 + direction * 16 + speed
         Picture1.Invalidate()
     End Sub
 
     Private Sub ComboScrollDirection_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ComboScrollDirection.SelectedIndexChanged
         direction = VB6.GetItemData(ComboScrollDirection, ComboScrollDirection.SelectedIndex)
-        iSubData2 = CInt(scrolltype * 64L + direction * 16L + speed * 1L)
+        iSubData2 = scrolltype * 64 + direction * 16 + speed
         Picture1.Invalidate()
     End Sub
 
     Private Sub ComboScrollSpeed_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ComboScrollSpeed.SelectedIndexChanged
         speed = VB6.GetItemData(ComboScrollSpeed, ComboScrollSpeed.SelectedIndex)
-        iSubData2 = CInt(scrolltype * 64L + direction * 16L + speed * 1L)
+        iSubData2 = scrolltype * 64 + direction * 16 + speed
         Picture1.Invalidate()
     End Sub
 
@@ -73,13 +73,11 @@ Public Class textvisible
                         ' Column k is stored as a 16-bit mask with bit i for row i. For example,
                         ' black rows 0 and 3 give 1 + 8 = 9.
                         iFont(k) = iFont(k) + 2 ^ i
-                    Else
-                        iFont(k) = iFont(k) + 0
                     End If
                 Next i
             Next k
             ' On failure the dialog closes without writing any block fields.
-            If main.ex_put(iSubData1, n, iFont) = False Then 'iSubData1(参照渡し)
+            If main.ex_put(iSubData1, n, iFont) = 0 Then 'iSubData1(参照渡し)
                 c.Dispose()
                 Me.Close()
                 Exit Sub
@@ -106,9 +104,9 @@ Public Class textvisible
         Me.Text = "X=" & iX & " Y=" & iY
         ' All three fields are decoded before any combo is set, because setting SelectedIndex
         ' fires the handlers above, which repack iSubData2 from these fields.
-        scrolltype = CInt((iSubData2 And 192L) / 64) '11000000/0x40
-        direction = CInt((iSubData2 And 48L) / 16)   '00110000/0x10
-        speed = CInt((iSubData2 And 15L) / 1)        '00001111/0x1
+        scrolltype = (iSubData2 And 192) \ 64 '11000000/0x40
+        direction = (iSubData2 And 48) \ 16   '00110000/0x10
+        speed = iSubData2 And 15               '00001111/0x1
         For i = 0 To 2
             If VB6.GetItemData(ComboScrollType, i) = scrolltype Then ComboScrollType.SelectedIndex = i
         Next i
@@ -130,7 +128,7 @@ Public Class textvisible
         Dim i, n As Integer
 
         c.Dispose()
-        If main.ex_check = False Then  '領域割り当てチェック
+        If main.ex_check() = 0 Then  '領域割り当てチェック
             Me.Close()
             Return
         End If

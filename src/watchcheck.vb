@@ -16,27 +16,27 @@ Public Class watchcheck
         ' Packs 16 bits: compare from bit 11 up, hour in bits 6-10, minute in bits 0-5. For
         ' example, compare 2 at 13:45 gives 4096+832+45 = 4973, so iSubData1 = 19 and iSubData2 =
         ' 109. The masks keep each division exact.
-        i = compare * 2048 + hour * 64 + min * 1
-        iSubData1 = (i And &HFF00) / 256
-        iSubData2 = (i And &HFF) / 1
+        i = compare * 2048 + hour * 64 + min
+        iSubData1 = (i And &HFF00) \ 256
+        iSubData2 = i And &HFF
         Picture1.Invalidate()
     End Sub
 
     Private Sub ComboHour_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ComboHour.SelectedIndexChanged
         Dim i As Integer
         hour = GetItemData(ComboHour, ComboHour.SelectedIndex)
-        i = compare * 2048 + hour * 64 + min * 1
-        iSubData1 = (i And &HFF00) / 256
-        iSubData2 = (i And &HFF) / 1
+        i = compare * 2048 + hour * 64 + min
+        iSubData1 = (i And &HFF00) \ 256
+        iSubData2 = i And &HFF
         Picture1.Invalidate()
     End Sub
 
     Private Sub ComboMin_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ComboMin.SelectedIndexChanged
         Dim i As Integer
         min = GetItemData(ComboMin, ComboMin.SelectedIndex)
-        i = compare * 2048 + hour * 64 + min * 1
-        iSubData1 = (i And &HFF00) / 256
-        iSubData2 = (i And &HFF) / 1
+        i = compare * 2048 + hour * 64 + min
+        iSubData1 = (i And &HFF00) \ 256
+        iSubData2 = i And &HFF
         Picture1.Invalidate()
     End Sub
 
@@ -80,11 +80,11 @@ Public Class watchcheck
         Dim i As Integer
         Me.Text = "X=" & iX & " Y=" & iY
         '条件
-        compare = ((iSubData1 * 256& + iSubData2) And &HF800&) / 2048
+        compare = ((iSubData1 * 256 + iSubData2) And &HF800) \ 2048
         '時
-        hour = ((iSubData1 * 256& + iSubData2) And &H7C0&) / 64
+        hour = ((iSubData1 * 256 + iSubData2) And &H7C0) \ 64
         '分
-        min = ((iSubData1 * 256& + iSubData2) And &H3F&) / 1
+        min = (iSubData1 * 256 + iSubData2) And &H3F
 
         ' All three fields are decoded before any combo is set, because each selection handler
         ' repacks from compare, hour and min together.
@@ -165,9 +165,8 @@ Public Class watchcheck
     End Sub
 
     Private Sub Picture1_Paint(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.PaintEventArgs) Handles Picture1.Paint
-        Dim Graphics As System.Drawing.Graphics = eventArgs.Graphics
         ' The preview draws the working copies, not the stored cell.
-        main.block_change(Graphics, 0, 0, iSubType, iSubYes, iSubNo, iSubData1, iSubData2, False)
+        main.block_change(eventArgs.Graphics, 0, 0, iSubType, iSubYes, iSubNo, iSubData1, iSubData2, False)
     End Sub
 
 End Class
