@@ -54,7 +54,7 @@ Public Class TransferTests
         Assert.Contains(",0x0041,", h(24))
         Dim log As String = IO.Path.Combine(Batch, "make.log")
         Dim until As Date = Now.AddSeconds(10)
-        Do Until IO.File.Exists(log) Or Now > until
+        Do Until (IO.File.Exists(log) AndAlso IO.File.ReadAllText(log).EndsWith(vbLf)) Or Now > until
             Threading.Thread.Sleep(100)
         Loop
         Dim args As String = sBatchpath & " " & sCompilerpath & " " & sWriterpath & " COM3"
